@@ -35,6 +35,7 @@ Module ApiFindF
     Private z As Integer, z1 As Long, z2 As Long
     Public zmax As Long
     Public IsSysGroupF As Integer = 0
+    Public ItsFirstS As Integer = 0, CurrentDiskC As String = "", CurrentDiskCIdentify As Integer = 0
     Public IconGroupI(4) As Integer
     Public Structure FILETIME
         Dim dwLowDateTime As UInt32

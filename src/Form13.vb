@@ -100,7 +100,7 @@ Public Class Form13
 
     End Sub
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        If iAdm = False Then
+        If IsAdm() = False Then
             MessageBoxEx.Show(LanguageBD(396), "JCleaner", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If

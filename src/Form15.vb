@@ -614,7 +614,7 @@ Public Class Form15
     ''' <summary>
     ''' Without admin rights, rows outside these areas cannot be checked. HKEY_CURRENT_USER is
     ''' always allowed. HKEY_USERS is allowed only under the current user's SID, compared in lower
-    ''' case on both sides. HKEY_CLASSES_ROOT is allowed only when CheckKeyExist confirms the key;
+    ''' case on both sides. HKEY_CLASSES_ROOT is allowed only when InitKey confirms the key;
     ''' every other hive is refused.
     ''' </summary>
     Private Sub ListView6_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles ListView6.ItemCheck
@@ -624,7 +624,7 @@ Public Class Form15
 
             Select Case Root
                 Case "hkey_classes_root"
-                    If Not CheckKeyExist(ERegistryPossibleRoots.HKEY_CLASSES_ROOT, GetKeyPath(key)) Then
+                    If Not InitKey(ERegistryPossibleRoots.HKEY_CLASSES_ROOT, GetKeyPath(key)) Then
                         e.NewValue = CheckState.Unchecked
                     End If
                 Case "hkey_current_user"

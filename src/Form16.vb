@@ -484,7 +484,7 @@ Public Class Form16
                                 Case LCase("Binary")
                                     SetRegValue(rKey, keySub, vItms(1), vItms(2), RegistryValueKind.Binary)
                                 Case LCase("DWord")
-                                    SetRegValue(rKey, keySub, vItms(1), vItms(2), RegistryValueKind.Binary)
+                                    SetRegValue(rKey, keySub, vItms(1), vItms(2), RegistryValueKind.DWord)
                                 Case LCase("QWord")
                                     SetRegValue(rKey, keySub, vItms(1), vItms(2), RegistryValueKind.QWord)
                                 Case LCase("MultiString")

@@ -5,6 +5,7 @@ Public Class Form6
     ''' </summary>
     Private NowIsScanProcess As Boolean = False
     Private CurDot As Integer
+    Private templbl As String = ""
     ''' <summary>
     ''' Stage selector for Timer4_Tick; 0 means no delete is running.
     ''' </summary>

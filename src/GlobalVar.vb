@@ -29,6 +29,14 @@ Module GlobalVar
     Public IgnDEmptyF(0) As String, ScanDrvNow As Boolean = False, ErrLShow As Boolean = False, ScanDRvOneC As Boolean = False
     Public RefreshListAfrerUPD As Boolean = False, appIsStartD As Boolean = False, OneUPDAppDB As Boolean = False, rbdCmd As Boolean = False
     Public StopRefresh As Boolean = False, StopTabW As Boolean = False
+    Public AppLoadComplete As Integer = 0, CurLang As String = "English [Default]", LangPath As String = ""
+    Public ConfPatch As String = "Data\Config.set", LPatch As String = "", OStype As Integer, XPsize As Integer = 0, XPsizeH As Integer = 0
+    Public CurentIgnoreType As Integer, CountCore As Integer = 1, ExtF1 As Integer, JFolderScan As Boolean
+    Public RunRestRegErr As Integer, SelectRegErrorCount As Integer, saveBackUpinOneF As Integer, NeedRescanReg As Integer
+    Public CurAutoOperation As Integer, AutoScanOk As Integer, AutoScanStopUser As Integer, NoFoundAll As Integer
+    Public NumRescan As Integer, TimeToDel As Integer, DiskClrAllSelSize As Double
+    Public ListNotChangeIfLoad As Integer = 1, ListNotChangeIfLoad7 As Integer = 1, ListNotChangeIfLoad9 As Integer = 1
+    Public RBcopleate As Integer, RollBacupNoView As Boolean, StartUPSoftKeyFirst As Integer, VListRCenter() As String = {""}
 
     Sub Main()
         ' SetCompatibleTextRenderingDefault must run before any window is created, or it throws

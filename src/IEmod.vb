@@ -31,6 +31,7 @@ Module IEmod
     Public Const URLHISTORY_CACHE_ENTRY As Integer = &H200000
     Public Const URLCACHE_FIND_DEFAULT_FILTER As Integer = NORMAL_CACHE_ENTRY Or COOKIE_CACHE_ENTRY Or URLHISTORY_CACHE_ENTRY Or TRACK_OFFLINE_CACHE_ENTRY Or TRACK_ONLINE_CACHE_ENTRY Or STICKY_CACHE_ENTRY
     Public StopIEsEARCH As Integer = 0
+    Public StopDelFile As Integer = 0
 
     Public Function delurlcache(ByVal xurl As String) As Integer
         Dim Cch As Long

@@ -7,6 +7,8 @@ Module Iniwork
                                               ByVal lpReturnedString As String,
                                               ByVal nSize As Integer,
                                               ByVal lpFileName As String) As Integer
+    ' Mono fails on a Nothing String here after the call, so the key list passes IntPtr.Zero.
+    Private Declare Unicode Function GetPrivateProfileStringW Lib "kernel32.dll" (ByVal lpAppName As String, ByVal lpKeyName As IntPtr, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Unicode Function WritePrivateProfileStringW Lib "kernel32.dll" (ByVal lpAppName As String,
                                                 ByVal lpKeyName As String,
                                                 ByVal lpString As String,
@@ -31,7 +33,7 @@ Module Iniwork
         ' "b" is stored as "a  b".
         For i = 1 To Len(sValue)
             If Mid$(sValue, i, 1) = vbCr Or Mid$(sValue, i, 1) = vbLf Then
-                Mid$(sValue, i) = Chr$(32)
+                Mid$(sValue, i) = Chr(32)
             End If
         Next i
         sTempString = sValue
@@ -61,7 +63,7 @@ Module Iniwork
         sTemp = Space$(8192)
         ' A Nothing key returns every key name in the section, separated by nulls. For example,
         ' iLen 4 gives "a" null "b" null, and trimming the last null yields {"a","b"}.
-        iLen = GetPrivateProfileStringW(New String(sSection.ToCharArray()), Nothing,
+        iLen = GetPrivateProfileStringW(New String(sSection.ToCharArray()), IntPtr.Zero,
                                         New String("".ToCharArray()), sTemp,
                                         8192, New String(sINIFile.ToCharArray()))
         sTemp = Left(sTemp, iLen)

@@ -15,6 +15,24 @@ Partial Module Module1
 
     Public ListLVDefStyle() As Integer
 
+    ' Lists of SetWinStyle: 0, 2, 3, 4, 6 and 8 are ListView1, 3, 4, 5, 7 and 9 of Form1 (Form8
+    ' hosts 1, 9 and 7); the forms' own SetWinStyle act on 0.
+    Public Enum EnWin
+        Home = 0
+        ArchCertif = 2
+        FunNotif = 3
+        HelpProg = 4
+        Monitoring = 6
+        WinReg = 8
+        SelIcon = 0
+        HelpHash = 8
+        ParseCmd = 6
+        CopyMove = 0
+        FindFilesDirs = 0
+        Reg = 0
+        SearchB = 0
+    End Enum
+
     ''' <summary>
     ''' Elements picks a list: 0, 2, 3, 4, 6 and 8 map to ListView1, 3, 4, 5, 7 and 9. Other values
     ''' change nothing. It runs only when GetOSv is 6 or more, and ListLVDefStyle needs at least 9
@@ -500,6 +518,17 @@ Partial Module Module1
                 Next
 
                 Return sbHash.ToString()
+            End Using
+        Catch ex As Exception
+            Return ""
+        End Try
+    End Function
+
+    ''' <summary>SHA-1 of a file's bytes, upper-case hex like GetShaStr; "" when it can't be read.</summary>
+    Function GetSha(ByVal FilePath As String) As String
+        Try
+            Using sha As SHA1 = SHA1.Create(), fs As New FileStream(FilePath, FileMode.Open, FileAccess.Read)
+                Return BitConverter.ToString(sha.ComputeHash(fs)).Replace("-", "")
             End Using
         Catch ex As Exception
             Return ""

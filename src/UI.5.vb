@@ -35,6 +35,11 @@ Partial Module UI
         ModernGame
     End Enum
 
+    Enum ColorTheme
+        Light = 0
+        Dark = 1
+    End Enum
+
     '------------------------------------------------------------------------------------------------------
     Public Function SetFont(ByVal Frm As Integer, ByVal size As Integer, Optional fname As Integer = 0) As Boolean
         Dim tmpF As Font
@@ -511,10 +516,12 @@ Partial Module UI
         DWMWA_USE_IMMERSIVE_DARK_MODE = 20
         DWMWA_WINDOW_CORNER_PREFERENCE = 33
         DWMWA_BORDER_COLOR = 34
+        DWMWA_BORDER_COLOR_2 = 34
         DWMWA_CAPTION_COLOR = 35
         DWMWA_TEXT_COLOR = 36
         DWMWA_VISIBLE_FRAME_BORDER_THICKNESS = 37
         DWMWA_SYSTEMBACKDROP_TYPE = 38
+        DWMWA_CAPTION_COLOR_2 = 38
         DWMWA_LAST = 39
         DWMWA_MICA_EFFECT = 1029
         DWMWA_USE_IMMERSIVE_DARK_MODE_BEFORE_20H1 = 19

@@ -46,7 +46,7 @@ Partial Module UI
     End Function
 
     <DllImport("uxtheme", EntryPoint:="SetWindowTheme", CharSet:=CharSet.Unicode)>
-    Private Function SetWindowTheme(ByVal hWnd As IntPtr, ByVal SubAppName As String, ByVal SubId As String) As Integer
+    Friend Function SetWindowTheme(ByVal hWnd As IntPtr, ByVal SubAppName As String, ByVal SubId As String) As Integer
     End Function
 
     <DllImport("user32", EntryPoint:="EnumChildWindows")>

@@ -10,6 +10,7 @@ Module Update
     Dim T77 As Thread = Nothing
     Public ShowUPDwindow As Integer = 0
     Public curstateWindows As Integer = 0
+    Public CheckAutoUPDLastVer As Integer = 0, CheckAutoUPDLastFile As Integer = 0
     Function GetLastVer() As String
         Try
             Dim lngs As String = "http://updates.example/download/UPDJ/LastVer.txt"
