@@ -1,6 +1,9 @@
 ''' <summary>Form1: settings loaders, language, look and layout.</summary>
 Partial Class Form1
 
+    Public Sub GetSet1()
+    End Sub
+
     Public Sub GetSet2()
     End Sub
 
@@ -17,6 +20,7 @@ Partial Class Form1
     End Sub
 
     Public Sub SetLanguage()
+        If LanguageBD Is Nothing Then ReDim LanguageBD(450)
     End Sub
 
     Public Sub SetLanguageAPP()
