@@ -120,6 +120,7 @@ Public Class Form1
     End Sub
 
     Private Sub InitColumns()
+        InitColumnsStartUp()
     End Sub
 
     ' Navigation: link N shows tab N-1.

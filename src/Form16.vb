@@ -395,7 +395,7 @@ Public Class Form16
             ' A location containing ":\" restores a .lnk named after field 0 into that folder. Any
             ' other location writes value field 0 with data field 1 as a String, and only for
             ' six-field records.
-            If InStr(RegKeys, ":\") <> 0 Then
+            If InStr(RegKeys, ":\") <> 0 Or InStr(RegKeys, "/") = 1 Then
                 Dim vItmsFile(1) As String
                 ' The command is expected to start with a quote. The target runs up to the next
                 ' quote, and the arguments start two characters after it, skipping the quote and a
@@ -684,7 +684,7 @@ Public Class Form16
         ReDim VListRCenter(0)
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(path)
             System.Windows.Forms.Application.DoEvents()
-            posslash = foundFile.LastIndexOf("\")
+            posslash = foundFile.LastIndexOfAny({"\"c, "/"c})
             ' The startup backup file is expanded into one record per item, and GoTo skips the
             ' name checks below for it.
             Select Case LCase(Strings.Right(foundFile, Len(foundFile) - posslash - 1))

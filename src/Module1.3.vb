@@ -318,7 +318,7 @@ hell:
         ' writes a single value or shortcut record.
         Select Case OnlyOneValue
             Case False
-                objReader = New StreamWriter(PathBackup, True, System.Text.Encoding.Unicode)
+                objReader = New StreamWriter(PathBackup, True, System.Text.Encoding.Unicode) With {.NewLine = vbCrLf}
 
                 ' Reset before the search. The SearchFound handler sets it to 1, so afterwards it
                 ' tells whether the search reported anything.
@@ -370,7 +370,7 @@ hell:
 
             Case True
 
-                objReader = New StreamWriter(PathBackup, True, System.Text.Encoding.Unicode)
+                objReader = New StreamWriter(PathBackup, True, System.Text.Encoding.Unicode) With {.NewLine = vbCrLf}
 
                 Dim Ver As Integer = 0
                 Dim LinkorKeys As String

@@ -298,7 +298,7 @@ Partial Module Module1
 
         ' The file is deleted first, so the append-mode writer starts an empty UTF-16 file.
         My.Computer.FileSystem.DeleteFile(AppPath() & "Backup\StartUP Manager.Backup")
-        Dim sw2 As StreamWriter = New StreamWriter(AppPath() & "Backup\StartUP Manager.Backup", True, Encoding.Unicode)
+        Dim sw2 As StreamWriter = New StreamWriter(AppPath() & "Backup\StartUP Manager.Backup", True, Encoding.Unicode) With {.NewLine = vbCrLf}
         For i = 0 To UBound(lsList2) - 1
             If Len(lsList2(i).Trim) > 0 Then
                 sw2.Write(lsList2(i))
