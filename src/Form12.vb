@@ -1177,7 +1177,7 @@ Public Class Form12
     Private Function GetAllBackups(path As String) As Integer
         On Error Resume Next
         LastF12LV1Column = 2
-        For Each direct As String In My.Computer.FileSystem.GetDirectories(path)
+        For Each direct As String In My.Computer.FileSystem.GetDirectories(path).Select(Function(d) d.Replace("/", "\"))
             Application.DoEvents()
             If Not InStr(LCase(direct), LCase("Restore")) Then
                 ' InStr returns a position, and Or of the two positions is nonzero when either
@@ -1206,7 +1206,7 @@ Public Class Form12
         LastF12LV1Column = 2
         ListViewName1 = ListView1
         AddItem1("", "", "", "", "lv_clearJ")
-        For Each direct As String In My.Computer.FileSystem.GetDirectories(path)
+        For Each direct As String In My.Computer.FileSystem.GetDirectories(path).Select(Function(d) d.Replace("/", "\"))
             Application.DoEvents()
             If Not InStr(LCase(direct), LCase("Restore")) Then
                 If InStr(LCase(direct), LCase("\Reg_Backup_")) Or InStr(LCase(direct), LCase("\RollBack")) Then

@@ -218,7 +218,7 @@ Module IEmod
         part.IndentCount = 1
         ' Entries start checked. The size is kept as a string in both Tags and added to AllSizeF.
         part.Checked = True
-        Form1.ListView9.Items.Add(part)
+        lview.Items.Add(part)
         AllSizeF = AllSizeF + story
 
 

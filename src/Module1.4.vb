@@ -103,7 +103,7 @@ Partial Module Module1
         Else
             objWrirer1.Write(Value)
         End If
-        objWrirer1.WriteLine()
+        objWrirer1.Write(vbCrLf) ' the readers split on CR (WriteLine gives LF only on Linux)
         objWrirer1.Close()
         objWrirer1.Dispose()
         If addInList Then

@@ -155,7 +155,7 @@ Partial Module Module1
         If InitFileEX(path) Then
             For Each foundFile As String In My.Computer.FileSystem.GetFiles _
                (path)
-                a = foundFile.LastIndexOf("\")
+                a = foundFile.LastIndexOfAny({"\"c, "/"c})
                 temp = Right(foundFile, Len(foundFile) - a - 1)
                 If LCase((Mid(temp, Len(temp) - 3, 4))) = LCase(".lng") Then
                     ReDim Preserve LanguageList(UBound(LanguageList) + 1)

@@ -124,7 +124,7 @@ Partial Module Module1
                     Case RegistryValueKind.DWord
                         Value = BitConverter.ToInt32(BitConverter.GetBytes(CLng(Val(Value))), 0)
                     Case RegistryValueKind.QWord
-                        Value = CLng(Val(Value))
+                        Value = If(Long.TryParse(Value, Nothing), Long.Parse(Value), CLng(Val(Value)))
                     Case RegistryValueKind.Binary
                         Dim hx() As String = Split(Replace(Replace(Value, " ", ","), ",,", ","), ",")
                         Dim b As New List(Of Byte)

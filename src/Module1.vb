@@ -23,8 +23,9 @@ Partial Module Module1
         If InStr(1, FileName, vbCrLf) <> 0 Then Return True
         If InStr(1, FileName, vbCr) <> 0 Then Return True
         If InStr(1, FileName, vbLf) <> 0 Then Return True
-        ' Path.PathSeparator is ';' on Windows, so a list of several paths is rejected.
-        If InStr(1, FileName, Path.PathSeparator) <> 0 Then Return True
+        ' Path.PathSeparator is ';' on Windows, so a list of several paths is rejected. (Written
+        ' out: on Linux the separator is ':', which every drive path holds.)
+        If InStr(1, FileName, ";") <> 0 Then Return True
 
         ' IndexOf(":", 2) ignores the drive colon and catches any later one. The other characters
         ' cannot appear in a Windows path.
@@ -40,8 +41,8 @@ Partial Module Module1
 
         If Asc(Mid(FileName, Len(FileName), 1)) = 63 Then Return True
         ' Checks the same path again with "x:\" replaced by the VStoreP prefix. For example,
-        ' "c:\a\b" is tried as VStoreP & "a\b".
-        If Len(FileName) > 4 Then
+        ' "c:\a\b" is tried as VStoreP & "a\b". Only a drive-path VStoreP (none on Linux) is tried.
+        If Len(FileName) > 4 And Mid(VStoreP, 2, 2) = ":\" Then
             If InitFileEX3(VStoreP & Mid(FileName, 4)) = True Then Return True
         End If
         Return False
@@ -155,7 +156,7 @@ Partial Module Module1
         If InStr(1, FileName, vbCrLf) <> 0 Then Return True
         If InStr(1, FileName, vbCr) <> 0 Then Return True
         If InStr(1, FileName, vbLf) <> 0 Then Return True
-        If InStr(1, FileName, Path.PathSeparator) <> 0 Then Return True
+        If InStr(1, FileName, ";") <> 0 Then Return True
 
         If FileName.IndexOf(":", 2) > 0 Or FileName.IndexOf("*") > 0 Or FileName.IndexOf("/") > 0 Or FileName.IndexOf("?") > 0 Or FileName.IndexOf("<") > 0 Or FileName.IndexOf(">") > 0 Or FileName.IndexOf("|") > 0 Or LCase(FileName).IndexOf(LCase("%CLRVERSION%")) > 0 Or FileName.IndexOf(CChar("""")) > 0 Or Trim(FileName) = "" Then Return True
         FileInf = New FileInfo(FileName)

@@ -32,6 +32,7 @@ Module Update
                 length -= i
             Loop
 
+            HttpResp.Close()
             GetLastVer = ByteArrayToString(buffer)
         Catch ex As Exception
             GetLastVer = ""
@@ -64,6 +65,7 @@ Module Update
                 length -= i
             Loop
 
+            HttpResp.Close()
             GetWathNews = ByteArrayToString(buffer)
         Catch ex As Exception
             GetWathNews = "err"
@@ -96,6 +98,7 @@ Module Update
                 length -= i
             Loop
 
+            HttpResp.Close()
             GetNewFile = ByteArrayToString(buffer)
         Catch ex As Exception
             GetNewFile = "err"

@@ -85,7 +85,7 @@ Public Class VReg
             Case RegistryValueKind.QWord : Return CLng(v).ToString
             Case RegistryValueKind.MultiString : Return Join(CType(v, String()), "‡|‡")
             Case RegistryValueKind.Binary, RegistryValueKind.None, RegistryValueKind.Unknown
-                If TypeOf v Is Byte() Then Return BitConverter.ToString(CType(v, Byte())).Replace("-", ",")
+                If TypeOf v Is Byte() Then Return BitConverter.ToString(CType(v, Byte())).Replace("-", ",").ToLower
         End Select
         Return If(v, "").ToString
     End Function

@@ -551,7 +551,7 @@ Module WTask
                         Form1.AddStartUpItem(Nothing, Nothing)
                     Else
                         Pastname = GetRegValue(RegistryHive.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\" & Pastname, "", iErr)
-                        If Pastname.Trim = "" Then
+                        If Trim(Pastname) = "" Then
                             Form1.AddStartUpItem(Nothing, Nothing)
                         Else
                             If InitFileEX(CorectStr(Pastname)) Then
