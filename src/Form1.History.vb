@@ -65,21 +65,7 @@ Partial Class Form1
                 For Each g As String In Guids
                     HistoryValues(i, ExplorerKey & "UserAssist\" & g & "\Count", False, True)
                 Next
-            Case 7
-                ' IEmod lists the history entries ("83") with the size as third column; it is moved
-                ' to the extra column and AllSizeF (the disk total) is left as it was.
-                Dim n As Integer = ListView7.Items.Count, s As Long = AllSizeF
-                StopIEsEARCH = 0
-                Try
-                    GetURLCache(ListView7, "83", 14, ScanHistoryList(i))
-                Catch ex As Exception
-                End Try
-                AllSizeF = s
-                For Each Itm As ListViewItem In ListView7.Items.Cast(Of ListViewItem).Skip(n).ToArray
-                    Itm.SubItems.Add(Itm.SubItems(2).Text)
-                    Itm.SubItems(2).Text = Itm.SubItems(1).Text
-                    Itm.Tag = "U"
-                Next
+            Case 7 : HistoryUrls(i, "83")
             Case 8
                 HistoryValues(i, "Software\Microsoft\MediaPlayer\Player\RecentFileList")
                 HistoryValues(i, "Software\Microsoft\MediaPlayer\Player\RecentURLList")
@@ -95,7 +81,27 @@ Partial Class Form1
                     Next
                 End If
             Case 14 : HistoryValues(i, ExplorerKey & "StreamMRU")
+            Case 15 : HistoryUrls(i, "81")
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' URL cache entries through IEmod ("83" history, "81" temporary files). IEmod puts the size in
+    ''' the third column; it moves to the extra one, and AllSizeF (the disk total) is kept.
+    ''' </summary>
+    Private Sub HistoryUrls(ByVal i As Integer, ByVal Type As String)
+        Dim n As Integer = ListView7.Items.Count, s As Long = AllSizeF
+        StopIEsEARCH = 0
+        Try
+            GetURLCache(ListView7, Type, 14, ScanHistoryList(i))
+        Catch ex As Exception
+        End Try
+        AllSizeF = s
+        For Each Itm As ListViewItem In ListView7.Items.Cast(Of ListViewItem).Skip(n).ToArray
+            Itm.SubItems.Add(Itm.SubItems(2).Text)
+            Itm.SubItems(2).Text = Itm.SubItems(1).Text
+            Itm.Tag = "U"
+        Next
     End Sub
 
     ''' <summary>Adds the named values of an HKCU key (and of its subkeys when asked). UserAssist names are ROT13.</summary>
@@ -410,11 +416,12 @@ Partial Class Form1
         ShowListCount()
     End Sub
 
-    ''' <summary>The count of the current tab's list, while tab 2, 3 or 5 is shown.</summary>
+    ''' <summary>The count of the current tab's list in ToolStripLabel5 (SetCTRL shows it on tabs 2-5; tab 4's text is put back).</summary>
     Private Sub ShowListCount()
         Select Case TabControl1.SelectedIndex
             Case 2 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView7.Items.Count & " | " & LanguageBD(162) & " " & ListView7.CheckedItems.Count
             Case 3 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView3.Items.Count
+            Case 4 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView4.Items.Count
             Case 5 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView5.Items.Count
         End Select
     End Sub

@@ -363,6 +363,7 @@ Partial Class Form1
             TabControl1.Height = Math.Max(0, Host.ClientSize.Height - TabControl1.Top - If(StatusStrip1.Parent Is Host, StatusStrip1.Height, 0) + XPsizeH)
             If ToolStrip1.Parent IsNot Me And ToolStrip1.Parent IsNot Nothing Then ToolStrip1.Width = ToolStrip1.Parent.ClientSize.Width - 12
         End If
+        SetBtnPos()
         For Each lv As ListView In ListViews()
             For Each c As ColumnHeader In lv.Columns
                 DefWidth(c)

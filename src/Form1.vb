@@ -120,7 +120,12 @@ Public Class Form1
     End Sub
 
     Private Sub InitColumns()
+        InitColumnsReg()
+        InitColumnsDisk()
+        InitColumnsHistory()
+        InitColumnsSoft()
         InitColumnsStartUp()
+        InitColumnsUninstall()
     End Sub
 
     ' Navigation: link N shows tab N-1.

@@ -617,7 +617,7 @@ hell:
         Dim i2 As Long = Str1.LastIndexOf("}")
         If i1 > 0 Then
             If i2 > i1 Then
-                Ret = Mid(Str1, i1, i2 - i1)
+                Ret = Mid(Str1, i1 + 1, i2 - i1 + 1)
             End If
         Else
             Ret = Str

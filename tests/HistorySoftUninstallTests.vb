@@ -16,6 +16,7 @@ Public Class HistorySoftUninstallTests
     Public Sub HistoryScanCleansTheCheckedTracesAfterABackup()
         Dim f As Form1 = TestApp.Start()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "alnotor-history")
+        Dim oldDir As String = Environment.GetEnvironmentVariable("ALNOTOR_FOLDERS"), oldCheck() As String = ScanHistoryCheck.Clone
         Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", dir)
         Dim lnk As String = Path.Combine(GetSpecialFolderPath(Folder.CSIDL_RECENT), "zq doc.txt.lnk")
         File.WriteAllText(lnk, "x")
@@ -41,7 +42,8 @@ Public Class HistorySoftUninstallTests
         Assert.Equal("notepad zq.txt\1", Registry.CurrentUser.OpenSubKey(RunMRU).GetValue("zq"))
         Registry.CurrentUser.OpenSubKey(RunMRU, True).DeleteValue("zq")
         File.Delete(vBackUPpath)
-        Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", Nothing)
+        Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", oldDir)
+        ScanHistoryCheck = oldCheck
         Directory.Delete(dir, True)
     End Sub
 

@@ -39,7 +39,6 @@ Public Class RegistryCleanerTests
     Private Shared Function Start() As Form1
         Dim f As Form1 = TestApp.Start()
         f.TabControl1.SelectedIndex = 0
-        If f.ListView1.Columns.Count = 0 Then f.InitColumnsReg() ' until Form1_Load builds them
         For i As Integer = 4 To 15
             SettingAPP(i) = "1"
         Next
@@ -133,7 +132,7 @@ Public Class RegistryCleanerTests
             Assert.Equal("C:\RegCleanerTest\fix.dll", CR.OpenSubKey(clsid & "\InprocServer32").GetValue(""))
             Assert.Equal("Both", CR.OpenSubKey(clsid & "\InprocServer32").GetValue("ThreadingModel"))
             Global.ALNOTOR.My.MyProject.Forms.Form16.GetBackups(AppPath() & "Backup")
-            Assert.Contains(VListRCenter, Function(s) s IsNot Nothing AndAlso s.StartsWith("Registry Cleaner‡;|‡") AndAlso s.Contains(Mid(bk, InStrRev(bk, "\") + 1) & "‡;|‡2 Errors‡;|‡") AndAlso s.EndsWith("‡;|‡" & GetUName(False)))
+            Assert.Contains(VListRCenter, Function(s) s IsNot Nothing AndAlso s.StartsWith("Registry Cleaner‡;|‡" & Mid(bk, InStrRev(bk, "\") + 1) & "‡;|‡2 Errors‡;|‡") AndAlso s.EndsWith("‡;|‡" & GetUName(False)))
         Finally
             File.Delete(bk)
         End Try

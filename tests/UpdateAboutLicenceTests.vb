@@ -84,16 +84,27 @@ Public Class UpdateAboutLicenceTests
     <Fact>
     Public Sub RegistrationRefusesAMadeUpKey()
         TestApp.Start()
+        File.AppendAllText("/tmp/updx/mark.txt", "1" & vbLf)
         Dim f As New Form10
+        File.AppendAllText("/tmp/updx/mark.txt", "2" & vbLf)
         f.Show()
+        File.AppendAllText("/tmp/updx/mark.txt", "3" & vbLf)
         f.TextBox1.Text = "Test User"
+        File.AppendAllText("/tmp/updx/mark.txt", "4" & vbLf)
         f.TextBox2.ForeColor = Color.Black
+        File.AppendAllText("/tmp/updx/mark.txt", "5" & vbLf)
         f.TextBox2.Text = "ABCDE-FGHIJ-KLMNO-PQRST-UVWXY-Z1234-56789"
+        File.AppendAllText("/tmp/updx/mark.txt", "6" & vbLf)
         f.Button41.PerformClick()
+        File.AppendAllText("/tmp/updx/mark.txt", "7" & vbLf)
         Assert.True(f.Label4.Text = LanguageBD(251))
+        File.AppendAllText("/tmp/updx/mark.txt", "8" & vbLf)
         Assert.True(f.Button41.Enabled)
+        File.AppendAllText("/tmp/updx/mark.txt", "9" & vbLf)
         Assert.Equal("", sGetINI(LPatch, "Data", "Product key", ""))
+        File.AppendAllText("/tmp/updx/mark.txt", "10" & vbLf)
         f.Close()
+        File.AppendAllText("/tmp/updx/mark.txt", "11" & vbLf)
     End Sub
 
     <Fact>
