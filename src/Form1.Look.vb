@@ -1,7 +1,7 @@
 ''' <summary>Form1: settings loaders, look and layout (the language part is in Form1.Lang.vb).</summary>
 Partial Class Form1
 
-    ' Column widths as the lists were built, and the English header texts (Form1.Lang.vb).
+    ' Column widths as the lists were built.
     Private ReadOnly DefColWidth As New Dictionary(Of ColumnHeader, Integer)
 
 #Region "Settings loaders"
@@ -327,7 +327,8 @@ Partial Class Form1
 
     ''' <summary>
     ''' Lays out the header, links, side panel, tool strip and tabs for the window size and layout
-    ''' (SettingAPP(51)), or fits the tabs to Form8 while it holds them; then stretches the columns.
+    ''' (SettingAPP(51)), or fits the tabs to Form8 while it holds them; then the buttons (SetBtnPos)
+    ''' and the column stretch.
     ''' </summary>
     Public Sub ResizedForm()
         If WindowState = FormWindowState.Minimized Then Exit Sub

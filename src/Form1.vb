@@ -42,6 +42,8 @@ Public Class Form1
         Next
 
         GetSet1()
+        ' The edition decides which registry categories GetSet2 may switch on.
+        CheckLicence()
         GetSet2()
         GetSet3()
         GetSet4()
@@ -53,10 +55,9 @@ Public Class Form1
 
         CurLang = "English [Default]"
         If SettingAPP(0) <> "" AndAlso InitFileEX(LangPath & "\" & SettingAPP(0) & ".lng") Then CurLang = SettingAPP(0) & ".lng"
+        InitColumns()
         SetLanguage()
         SetLanguageAPP()
-        CheckLicence()
-        InitColumns()
 
         SetTheme(Me, StartTheme(), True)
         SetFont(1, CInt(Val(SettingAPP(71))), CInt(Val(SettingAPP(84))))

@@ -86,6 +86,7 @@ Public Class UpdateAboutLicenceTests
         TestApp.Start()
         File.AppendAllText("/tmp/updx/mark.txt", "1" & vbLf)
         Dim f As New Form10
+        f.Timer1.Enabled = False
         File.AppendAllText("/tmp/updx/mark.txt", "2" & vbLf)
         f.Show()
         File.AppendAllText("/tmp/updx/mark.txt", "3" & vbLf)
