@@ -53,7 +53,6 @@ Public Class HistorySoftUninstallTests
         Registry.CurrentUser.CreateSubKey("Software\ZzqGoneVendor\App").SetValue("Path", "C:\Gone")
         Registry.CurrentUser.CreateSubKey("Software\ZzqKeptVendor\App").SetValue("Path", "C:\Kept")
         Registry.CurrentUser.CreateSubKey(Uninst & "ZzqKept").SetValue("Publisher", "ZzqKeptVendor Ltd")
-        If f.ListView3.Columns.Count = 0 Then f.InitColumnsSoft()
         f.TabControl1.SelectedIndex = 3
         f.LoadSoftKeys()
         Dim names = f.ListView3.Items.Cast(Of ListViewItem).Select(Function(r) LCase(r.Text)).ToList

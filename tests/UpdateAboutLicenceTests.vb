@@ -2,12 +2,12 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
 
-''' <summary>Update check (Form13), about window, edition notice, registration, activation and licence texts.</summary>
+''' <summary>Update check (Update, Form13), about window (Form9), edition notice (Form18), registration (Form10), licence texts (Form20).</summary>
 Public Class UpdateAboutLicenceTests
     ''' <summary>The program's version (Application.ProductVersion seen from the program).</summary>
     Private Shared ReadOnly Version As String = GetType(Form1).Assembly.GetName().Version.ToString()
 
-    Private Shared Function Pump(ByVal until As Func(Of Boolean)) As Boolean
+    Private Shared Function WaitFor(ByVal until As Func(Of Boolean)) As Boolean
         Dim sw As Stopwatch = Stopwatch.StartNew()
         Do Until until() Or sw.ElapsedMilliseconds > 20000
             Application.DoEvents()
@@ -24,6 +24,8 @@ Public Class UpdateAboutLicenceTests
         File.WriteAllText(Path.Combine(upd, "LastVer.txt"), lastVer, Encoding.Unicode)
         File.WriteAllText(Path.Combine(upd, "LastVerNews.txt"), "Faster registry scan.", Encoding.Unicode)
         File.WriteAllText(Path.Combine(upd, "LastVerFile.txt"), fileList, Encoding.Unicode)
+        Directory.CreateDirectory(Path.Combine(root, "www.alnotor.net", "download", "UPDJ", "Data"))
+        File.WriteAllText(Path.Combine(root, "www.alnotor.net", "download", "UPDJ", "Data", "upd-test.db.update"), "new database")
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
@@ -34,36 +36,57 @@ Public Class UpdateAboutLicenceTests
         Return p
     End Function
 
-    ''' <summary>Opens the update window as the about window's link does and waits for its check.</summary>
-    Private Shared Function CheckInForm13(ByVal lastVer As String, ByVal fileList As String) As Form13
-        TestApp.Start()
-        Dim p As Process = Serve(lastVer, fileList)
-        Try
-            FormUPDloadType = 1
-            Dim f As New Form13
-            f.Show()
-            Pump(Function() f.Label5.Text.EndsWith(lastVer))
-            Return f
-        Finally
-            p.Kill()
-        End Try
-    End Function
-
     <Fact>
     Public Sub UpdateCheckReportsANewerVersionWithItsNewsAndFiles()
-        Dim f As Form13 = CheckInForm13("9.0.0.0", "Data\upd-test.db|Application database|0123456789ABCDEF0123456789ABCDEF01234567")
+        ' The automatic check at start: Update.CheckUPD, then Form1 shows Form13 with its results.
+        TestApp.Start()
+        Dim p As Process = Serve("9.0.0.0", "Data\upd-test.db|Application database|0123456789ABCDEF0123456789ABCDEF01234567")
+        FormUPDloadType = 0
+        EndCheckUPD = 0
+        Global.ALNOTOR.Update.CheckUPD()
+        p.Kill()
+        Assert.Equal(1, EndCheckUPD)
+        Dim f As New Form13
+        f.Show()
         Assert.True(f.Label1.Text = LanguageBD(357))
         Assert.Equal("Faster registry scan.", f.TextBox1.Text)
         Assert.Equal("Data\upd-test.db", f.ListView1.Items(0).Text)
         Assert.Equal("Application database", f.ListView1.Items(0).SubItems(1).Text)
-        Assert.True(f.Label4.Text.EndsWith(Version))
+        Assert.True(f.Label4.Text.EndsWith(Version) And f.Label5.Text.EndsWith("9.0.0.0"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UpdateNowReplacesTheChangedFile()
+        ' Updating needs an elevated process (Form13 asks IsAdm; root here).
+        If Not IsAdm() Then Return
+        TestApp.Start()
+        File.WriteAllText(AppPath() & "Data\upd-test.db", "old database")
+        Dim p As Process = Serve("9.0.0.0", "Data\upd-test.db|Application database|0123456789ABCDEF0123456789ABCDEF01234567")
+        FormUPDloadType = 0
+        Global.ALNOTOR.Update.CheckUPD()
+        Dim f As New Form13
+        f.Show()
+        GetType(Form13).GetMethod("LinkLabel1_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.LinkLabel1, Nothing})
+        WaitFor(Function() f.Label1.Text = LanguageBD(375))
+        p.Kill()
+        Assert.Equal("new database", File.ReadAllText(AppPath() & "Data\upd-test.db"))
+        Assert.True(f.LinkLabel5.Visible)
+        File.Delete(AppPath() & "Data\upd-test.db")
         f.Close()
     End Sub
 
     <Fact>
     Public Sub UpdateCheckReportsNoneWhenTheVersionsMatch()
+        ' The check from the about window: Form13 with FormUPDloadType 1 asks the server itself.
+        TestApp.Start()
         File.WriteAllText(AppPath() & "Data\upd-same.txt", "same")
-        Dim f As Form13 = CheckInForm13(Version, "Data\upd-same.txt|Text|" & GetSha(AppPath() & "Data\upd-same.txt"))
+        Dim p As Process = Serve(Version, "Data\upd-same.txt|Text|" & GetSha(AppPath() & "Data\upd-same.txt"))
+        FormUPDloadType = 1
+        Dim f As New Form13
+        f.Show()
+        WaitFor(Function() f.Label5.Text.EndsWith(Version))
+        p.Kill()
         File.Delete(AppPath() & "Data\upd-same.txt")
         Assert.Equal(0, NeedUPD)
         Assert.Equal(0, f.ListView1.Items.Count)
@@ -82,30 +105,37 @@ Public Class UpdateAboutLicenceTests
     End Sub
 
     <Fact>
+    Public Sub EditionNoticeShowsTheFreeEditionAndIsRemembered()
+        TestApp.Start()
+        writeINI(AppPath() & ConfPatch, "General", "Start", "", True)
+        Dim f As New Form18
+        f.Show()
+        Assert.Contains("free version", f.LinkLabel2.Text)
+        f.Button1.PerformClick()
+        Assert.Equal("1", sGetINI(AppPath() & ConfPatch, "General", "Start", "0"))
+    End Sub
+
+    <Fact>
     Public Sub RegistrationRefusesAMadeUpKey()
         TestApp.Start()
-        File.AppendAllText("/tmp/updx/mark.txt", "1" & vbLf)
+        ' The edition notice pops up over the window (its Timer1); the user closes it with OK.
+        Dim seen As Boolean = False, t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim n As Form18 = Global.ALNOTOR.My.MyProject.Forms.Form18
+                               If n.Visible Then seen = True : t.Stop() : n.Button1.PerformClick()
+                           End Sub
+        t.Start()
         Dim f As New Form10
-        f.Timer1.Enabled = False
-        File.AppendAllText("/tmp/updx/mark.txt", "2" & vbLf)
         f.Show()
-        File.AppendAllText("/tmp/updx/mark.txt", "3" & vbLf)
+        Assert.True(WaitFor(Function() seen))
         f.TextBox1.Text = "Test User"
-        File.AppendAllText("/tmp/updx/mark.txt", "4" & vbLf)
         f.TextBox2.ForeColor = Color.Black
-        File.AppendAllText("/tmp/updx/mark.txt", "5" & vbLf)
         f.TextBox2.Text = "ABCDE-FGHIJ-KLMNO-PQRST-UVWXY-Z1234-56789"
-        File.AppendAllText("/tmp/updx/mark.txt", "6" & vbLf)
         f.Button41.PerformClick()
-        File.AppendAllText("/tmp/updx/mark.txt", "7" & vbLf)
         Assert.True(f.Label4.Text = LanguageBD(251))
-        File.AppendAllText("/tmp/updx/mark.txt", "8" & vbLf)
         Assert.True(f.Button41.Enabled)
-        File.AppendAllText("/tmp/updx/mark.txt", "9" & vbLf)
         Assert.Equal("", sGetINI(LPatch, "Data", "Product key", ""))
-        File.AppendAllText("/tmp/updx/mark.txt", "10" & vbLf)
         f.Close()
-        File.AppendAllText("/tmp/updx/mark.txt", "11" & vbLf)
     End Sub
 
     <Fact>
