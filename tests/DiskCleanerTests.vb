@@ -54,7 +54,6 @@ Public Class DiskCleanerTests
     Private Function Start() As Form1
         Dim f As Form1 = TestApp.Start()
         f.TabControl1.SelectedIndex = 1
-        If f.ListView9.Columns.Count = 0 Then f.InitColumnsDisk() ' until Form1_Load builds them
         f.GetSet3()
         ScanDiskList = {Replace(ScanDiskList(0), "|0|", "|1|"), Replace(ScanDiskList(1), "|0|", "|1|"), Root & "/drive|1|Scratch"}
         For i As Integer = 0 To UBound(ScanFileTypeCheck)

@@ -75,6 +75,9 @@ Public Class OneClickScheduleTests
     Public Sub OneClickFindsAllThreeKindsAndDeletesThemAfterTheCountdown()
         Dim f As Form1 = TestApp.Start()
         AutoDelete(28)
+        ' The one-click button sits on the registry tab's start panel, which a registry scan hides.
+        f.TabControl1.SelectedIndex = 0
+        f.Panel1.Visible = True
         f.Button15.PerformClick()
         Dim f6 As Form6 = Global.ALNOTOR.My.MyProject.Forms.Form6
         Try

@@ -1,8 +1,12 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
+Imports Program = ALNOTOR.My.MyProject
 
-''' <summary>Update check (Update, Form13), about window (Form9), edition notice (Form18), registration (Form10), licence texts (Form20).</summary>
+''' <summary>
+''' Update check (Update, Form13), about window (Form9), edition notice (Form18), registration (Form10), licence texts
+''' (Form20). The windows are the default instances, as the program opens them (their theme code reaches them so).
+''' </summary>
 Public Class UpdateAboutLicenceTests
     ''' <summary>The program's version (Application.ProductVersion seen from the program).</summary>
     Private Shared ReadOnly Version As String = GetType(Form1).Assembly.GetName().Version.ToString()
@@ -38,15 +42,16 @@ Public Class UpdateAboutLicenceTests
 
     <Fact>
     Public Sub UpdateCheckReportsANewerVersionWithItsNewsAndFiles()
-        ' The automatic check at start: Update.CheckUPD, then Form1 shows Form13 with its results.
+        ' The automatic check at start (Update.StartCheckUpdate); Form1 then shows Form13 with its results.
         TestApp.Start()
         Dim p As Process = Serve("9.0.0.0", "Data\upd-test.db|Application database|0123456789ABCDEF0123456789ABCDEF01234567")
         FormUPDloadType = 0
         EndCheckUPD = 0
-        Global.ALNOTOR.Update.CheckUPD()
+        Global.ALNOTOR.Update.StartCheckUpdate()
+        WaitFor(Function() EndCheckUPD = 1)
         p.Kill()
-        Assert.Equal(1, EndCheckUPD)
-        Dim f As New Form13
+        Assert.Equal(1, NeedUPD)
+        Dim f As Form13 = Program.Forms.Form13
         f.Show()
         Assert.True(f.Label1.Text = LanguageBD(357))
         Assert.Equal("Faster registry scan.", f.TextBox1.Text)
@@ -64,8 +69,10 @@ Public Class UpdateAboutLicenceTests
         File.WriteAllText(AppPath() & "Data\upd-test.db", "old database")
         Dim p As Process = Serve("9.0.0.0", "Data\upd-test.db|Application database|0123456789ABCDEF0123456789ABCDEF01234567")
         FormUPDloadType = 0
-        Global.ALNOTOR.Update.CheckUPD()
-        Dim f As New Form13
+        EndCheckUPD = 0
+        Global.ALNOTOR.Update.StartCheckUpdate()
+        WaitFor(Function() EndCheckUPD = 1)
+        Dim f As Form13 = Program.Forms.Form13
         f.Show()
         GetType(Form13).GetMethod("LinkLabel1_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.LinkLabel1, Nothing})
         WaitFor(Function() f.Label1.Text = LanguageBD(375))
@@ -83,7 +90,7 @@ Public Class UpdateAboutLicenceTests
         File.WriteAllText(AppPath() & "Data\upd-same.txt", "same")
         Dim p As Process = Serve(Version, "Data\upd-same.txt|Text|" & GetSha(AppPath() & "Data\upd-same.txt"))
         FormUPDloadType = 1
-        Dim f As New Form13
+        Dim f As Form13 = Program.Forms.Form13
         f.Show()
         WaitFor(Function() f.Label5.Text.EndsWith(Version))
         p.Kill()
@@ -97,7 +104,7 @@ Public Class UpdateAboutLicenceTests
     <Fact>
     Public Sub AboutShowsTheVersionAndTheFreeEdition()
         TestApp.Start()
-        Dim f As New Form9
+        Dim f As Form9 = Program.Forms.Form9
         f.Show()
         Assert.Equal("1", f.Label2.Text)
         Assert.Equal("Free", f.LinkLabel9.Text)
@@ -108,7 +115,7 @@ Public Class UpdateAboutLicenceTests
     Public Sub EditionNoticeShowsTheFreeEditionAndIsRemembered()
         TestApp.Start()
         writeINI(AppPath() & ConfPatch, "General", "Start", "", True)
-        Dim f As New Form18
+        Dim f As Form18 = Program.Forms.Form18
         f.Show()
         Assert.Contains("free version", f.LinkLabel2.Text)
         f.Button1.PerformClick()
@@ -121,11 +128,11 @@ Public Class UpdateAboutLicenceTests
         ' The edition notice pops up over the window (its Timer1); the user closes it with OK.
         Dim seen As Boolean = False, t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
-                               Dim n As Form18 = Global.ALNOTOR.My.MyProject.Forms.Form18
+                               Dim n As Form18 = Program.Forms.Form18
                                If n.Visible Then seen = True : t.Stop() : n.Button1.PerformClick()
                            End Sub
         t.Start()
-        Dim f As New Form10
+        Dim f As Form10 = Program.Forms.Form10
         f.Show()
         Assert.True(WaitFor(Function() seen))
         f.TextBox1.Text = "Test User"
@@ -141,7 +148,7 @@ Public Class UpdateAboutLicenceTests
     <Fact>
     Public Sub LicenceWindowShowsTheLicenceThenThePrivacyText()
         TestApp.Start()
-        Dim f As New Form20
+        Dim f As Form20 = Program.Forms.Form20
         f.Show()
         Assert.StartsWith("ALNOTOR licence agreement", f.RichTextBox1.Text)
         GetType(Form20).GetMethod("LinkLabel1_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.LinkLabel1, Nothing})
