@@ -109,7 +109,7 @@ Public Class Form1
         Dim Key As String = sGetINI(LPatch, "Data", "Product key", "").Trim
         Dim User As String = sGetINI(LPatch, "Data", "UserName", "").Trim
         If Len(Key) = 41 AndAlso initfile(LPatch) AndAlso LCase(Lenstr(User & Trim(LCase(StrReverse(Mid(Key, Len(Key) - 10, 11).Replace("-", "")))), Trim(LCase(Mid(Key, 1, 29))))) = Trim(LCase(Cval(Mid(Key, 1, 29)))) Then
-            If CheckHardware(sGetINI(LPatch, "Data", "HardwareKey", ""), Key) = True Then
+            If CheckHardware(sGetINI(LPatch, "Data", "HardwareKey", ""), Key) Is Nothing Then
                 DeleteItemsErr = False
                 LinkLabel2.Visible = False
                 If SettingAPP(49) <> "" Then Text = SettingAPP(49)
