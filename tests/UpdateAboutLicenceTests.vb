@@ -155,4 +155,21 @@ Public Class UpdateAboutLicenceTests
         Assert.StartsWith("ALNOTOR privacy note", f.RichTextBox1.Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub ActivationPostsItsRequestAndTheLicenceServerRefusesIt()
+        ' Form17 as the settings' "Activation Center" opens it; its request goes to the licence server stand-in.
+        TestApp.Start()
+        Dim p As Process = Serve(Version, "")
+        Dim f As Form17 = Program.Forms.Form17
+        f.Show()
+        Assert.Matches("^([0-9A-F]{2})+$", f.TextBox3.Text)
+        f.Button1.PerformClick()
+        Assert.StartsWith("POST http://alnotor.example/WebForm8.aspx 200", p.StandardOutput.ReadLine())
+        p.Kill()
+        Assert.Contains("refused", f.RichTextBox1.Text)
+        Assert.True(Program.Forms.Form1.LinkLabel2.Visible And DeleteItemsErr)
+        Assert.Equal("", sGetINI(LPatch, "Data", "HardwareKey", ""))
+        f.Close()
+    End Sub
 End Class

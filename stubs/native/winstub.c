@@ -22,6 +22,11 @@
  *           from the setting ALNOTOR_DRIVES, e.g. ALNOTOR_DRIVES="C=/srv/c;D=/mnt/data".
  *           Unset or empty: C is "/" and no other letter exists. GetLogicalDrives gives the
  *           letters of that setting as a bit mask (bit 0 = A).
+ * kernel32  CreateFileA (HddSN's "Declare Auto ... CreateFile" binds the A name on Mono): there are
+ *           no Windows devices here, so "\\.\PhysicalDriveN" and every other "\\.\" name fail
+ *           (INVALID_HANDLE_VALUE, ERROR_FILE_NOT_FOUND) and HddSN reads no disk identity. No mapped
+ *           caller opens ordinary files (RegOptimizer's CreateFileA binds "kernel32", not mapped),
+ *           so they fail too (ERROR_NOT_SUPPORTED); a failed open sends no DeviceIoControl.
  * uxtheme   SetWindowTheme; user32 ReleaseCapture, BeginPaint, EndPaint, IsWindowEnabled,
  *           GetWindowRect, ScreenToClient, InvalidateRect, GetWindowLongPtr, SetWindowLong(Ptr):
  *           do nothing and answer success. BeginPaint hands out a 1x1 libgdiplus memory graphics
@@ -678,6 +683,19 @@ EXPORT int64_t GetLogicalDrives(void)
         if (drive_root((char)('A' + i), root, sizeof root))
             mask |= (int64_t)1 << i;
     return mask;
+}
+
+/* ------------------------------------------------------------------ devices */
+
+EXPORT void *CreateFileA(const char *name, uint32_t access, uint32_t share, void *security,
+                         uint32_t disposition, uint32_t flags, void *template_file)
+{
+    if (name && (name[0] == '\\' || name[0] == '/') && name[1] == name[0] && name[2] == '.'
+        && name[3] == name[0])
+        errno = 2; /* ERROR_FILE_NOT_FOUND: no such device */
+    else
+        errno = 50; /* ERROR_NOT_SUPPORTED */
+    return INVALID_HANDLE_VALUE;
 }
 
 /* ------------------------------------------------------------------ uxtheme, user32 */
