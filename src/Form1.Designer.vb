@@ -403,9 +403,12 @@ Partial Class Form1
         Me.Panel2.Controls.Add(Me.Button8)
         Me.Panel2.Controls.Add(Me.Button7)
         Me.Panel2.Controls.Add(Me.Button6)
-        Me.Panel2.Location = New System.Drawing.Point(729, 0)
+        Me.Panel2.Controls.Add(Me.Button2)
+        Me.Panel2.Controls.Add(Me.Button4)
+        Me.Panel2.Controls.Add(Me.Button1)
+        Me.Panel2.Location = New System.Drawing.Point(259, 0)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(330, 40)
+        Me.Panel2.Size = New System.Drawing.Size(800, 40)
         Me.Panel2.TabIndex = 2
         '
         'LinkLabel2
@@ -416,7 +419,7 @@ Partial Class Form1
         Me.LinkLabel2.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.LinkLabel2.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
         Me.LinkLabel2.LinkColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.LinkLabel2.Location = New System.Drawing.Point(8, 12)
+        Me.LinkLabel2.Location = New System.Drawing.Point(478, 12)
         Me.LinkLabel2.Name = "LinkLabel2"
         Me.LinkLabel2.Size = New System.Drawing.Size(145, 15)
         Me.LinkLabel2.TabIndex = 3
@@ -433,7 +436,7 @@ Partial Class Form1
         Me.Button12.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button12.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Button12.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.Button12.Location = New System.Drawing.Point(180, 5)
+        Me.Button12.Location = New System.Drawing.Point(650, 5)
         Me.Button12.Name = "Button12"
         Me.Button12.Size = New System.Drawing.Size(30, 30)
         Me.Button12.TabIndex = 4
@@ -451,7 +454,7 @@ Partial Class Form1
         Me.Button8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button8.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Button8.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.Button8.Location = New System.Drawing.Point(216, 5)
+        Me.Button8.Location = New System.Drawing.Point(686, 5)
         Me.Button8.Name = "Button8"
         Me.Button8.Size = New System.Drawing.Size(30, 30)
         Me.Button8.TabIndex = 5
@@ -469,7 +472,7 @@ Partial Class Form1
         Me.Button7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button7.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Button7.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.Button7.Location = New System.Drawing.Point(252, 5)
+        Me.Button7.Location = New System.Drawing.Point(722, 5)
         Me.Button7.Name = "Button7"
         Me.Button7.Size = New System.Drawing.Size(30, 30)
         Me.Button7.TabIndex = 6
@@ -487,7 +490,7 @@ Partial Class Form1
         Me.Button6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button6.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Button6.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.Button6.Location = New System.Drawing.Point(288, 5)
+        Me.Button6.Location = New System.Drawing.Point(758, 5)
         Me.Button6.Name = "Button6"
         Me.Button6.Size = New System.Drawing.Size(30, 30)
         Me.Button6.TabIndex = 7
@@ -936,11 +939,7 @@ Partial Class Form1
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Panel1.BackColor = System.Drawing.Color.White
-        Me.Panel1.Controls.Add(Me.Button15)
         Me.Panel1.Controls.Add(Me.ScanButton)
-        Me.Panel1.Controls.Add(Me.Button2)
-        Me.Panel1.Controls.Add(Me.Button4)
-        Me.Panel1.Controls.Add(Me.Button1)
         Me.Panel1.Controls.Add(Me.ProgressBar2)
         Me.Panel1.Controls.Add(Me.PictureBox19)
         Me.Panel1.Controls.Add(Me.Label4)
@@ -979,10 +978,10 @@ Partial Class Form1
         Me.Button15.FlatAppearance.BorderColor = System.Drawing.Color.Silver
         Me.Button15.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button15.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
-        Me.Button15.Location = New System.Drawing.Point(700, 80)
+        Me.Button15.Location = New System.Drawing.Point(813, 81)
         Me.Button15.Name = "Button15"
         Me.Button15.Padding = New System.Windows.Forms.Padding(10, 0, 0, 0)
-        Me.Button15.Size = New System.Drawing.Size(320, 40)
+        Me.Button15.Size = New System.Drawing.Size(240, 40)
         Me.Button15.TabIndex = 20
         Me.Button15.TabStop = False
         Me.Button15.Tag = "228"
@@ -995,7 +994,7 @@ Partial Class Form1
         Me.Label16.AutoSize = True
         Me.Label16.BackColor = System.Drawing.Color.Transparent
         Me.Label16.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
-        Me.Label16.Location = New System.Drawing.Point(284, 9)
+        Me.Label16.Location = New System.Drawing.Point(201, 9)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(33, 21)
         Me.Label16.TabIndex = 0
@@ -1008,7 +1007,7 @@ Partial Class Form1
         Me.ScanButton.FlatAppearance.BorderColor = System.Drawing.Color.Silver
         Me.ScanButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ScanButton.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
-        Me.ScanButton.Location = New System.Drawing.Point(700, 24)
+        Me.ScanButton.Location = New System.Drawing.Point(850, 24)
         Me.ScanButton.Name = "ScanButton"
         Me.ScanButton.Padding = New System.Windows.Forms.Padding(0, 0, 5, 2)
         Me.ScanButton.Size = New System.Drawing.Size(170, 40)
@@ -1028,10 +1027,10 @@ Partial Class Form1
         Me.Button2.Font = New System.Drawing.Font("Segoe UI", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Button2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
         Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button2.Location = New System.Drawing.Point(700, 150)
+        Me.Button2.Location = New System.Drawing.Point(8, 5)
         Me.Button2.Name = "Button2"
         Me.Button2.Padding = New System.Windows.Forms.Padding(10, 0, 0, 0)
-        Me.Button2.Size = New System.Drawing.Size(320, 36)
+        Me.Button2.Size = New System.Drawing.Size(150, 30)
         Me.Button2.TabIndex = 22
         Me.Button2.TabStop = False
         Me.Button2.Text = "Registry backup"
@@ -1048,10 +1047,10 @@ Partial Class Form1
         Me.Button4.Font = New System.Drawing.Font("Segoe UI", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Button4.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
         Me.Button4.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button4.Location = New System.Drawing.Point(700, 192)
+        Me.Button4.Location = New System.Drawing.Point(164, 5)
         Me.Button4.Name = "Button4"
         Me.Button4.Padding = New System.Windows.Forms.Padding(10, 0, 0, 0)
-        Me.Button4.Size = New System.Drawing.Size(320, 36)
+        Me.Button4.Size = New System.Drawing.Size(150, 30)
         Me.Button4.TabIndex = 23
         Me.Button4.TabStop = False
         Me.Button4.Text = "Search in registry"
@@ -1068,10 +1067,10 @@ Partial Class Form1
         Me.Button1.Font = New System.Drawing.Font("Segoe UI", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Button1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button1.Location = New System.Drawing.Point(700, 234)
+        Me.Button1.Location = New System.Drawing.Point(320, 5)
         Me.Button1.Name = "Button1"
         Me.Button1.Padding = New System.Windows.Forms.Padding(10, 0, 0, 0)
-        Me.Button1.Size = New System.Drawing.Size(320, 36)
+        Me.Button1.Size = New System.Drawing.Size(150, 30)
         Me.Button1.TabIndex = 24
         Me.Button1.TabStop = False
         Me.Button1.Text = "Backup center"
@@ -1661,6 +1660,7 @@ Partial Class Form1
         Me.Controls.Add(Me.LinkLabelEx5)
         Me.Controls.Add(Me.LinkLabelEx6)
         Me.Controls.Add(Me.LinkLabelEx7)
+        Me.Controls.Add(Me.Button15)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Panel3)

@@ -244,6 +244,20 @@ Partial Class Form1
         End If
         LinkLabel2.Left = x - LinkLabel2.Width - 6
         LinkLabel2.Top = (Panel2.Height - LinkLabel2.Height) \ 2
+        ' The tool buttons (backup, search, backup center) left of the link, right to left.
+        If LinkLabel2.Visible Then x = LinkLabel2.Left - 6
+        For Each b As Button In {Button1, Button4, Button2}
+            b.Width = b.Padding.Left + If(b.Image Is Nothing, 0, b.Image.Width) + TextRenderer.MeasureText(b.Text, b.Font).Width + 16
+            b.Height = 30
+            x -= b.Width + 6
+            b.Left = x
+            b.Top = (Panel2.Height - b.Height) \ 2
+        Next
+        If x < 4 Then
+            Panel2.Width += 4 - x
+            SetBtnPos()
+            Exit Sub
+        End If
         Panel2.Left = ClientSize.Width - Panel2.Width
         Panel2.Top = 0
         Panel2.BackColor = If(PictureBox1.Visible, PictureBox1.BackColor, BackColor)
@@ -252,10 +266,14 @@ Partial Class Form1
         Button9.Left = ClientSize.Width - Button9.Width - 10
         Button31.Left = Button9.Left - Button31.Width - 6
         Button31.Top = Button9.Top
-        Button15.Left = Panel1.ClientSize.Width - Button15.Width - 33
-        For Each b As Button In {ScanButton, Button2, Button4, Button1}
-            b.Left = Button15.Left
-        Next
+        ScanButton.Left = Panel1.ClientSize.Width - ScanButton.Width - 33
+        ' The one-click button: right end of the tool strip row, the strip ends before it.
+        Button15.Width = Math.Max(200, Button15.Padding.Left + TextRenderer.MeasureText(Button15.Text, Button15.Font).Width + Label16.Width + 30)
+        If ToolStrip1.Parent Is Me Then
+            Button15.Left = ClientSize.Width - Button15.Width - 6
+            Button15.Top = ToolStrip1.Top + (ToolStrip1.Height - Button15.Height) \ 2
+            ToolStrip1.Width = Button15.Left - ToolStrip1.Left - 6
+        End If
         Label16.Left = Button15.Width - Label16.Width - 6
         Label16.Top = (Button15.Height - Label16.Height) \ 2
     End Sub

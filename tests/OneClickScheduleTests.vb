@@ -75,9 +75,9 @@ Public Class OneClickScheduleTests
     Public Sub OneClickFindsAllThreeKindsAndDeletesThemAfterTheCountdown()
         Dim f As Form1 = TestApp.Start()
         AutoDelete(28)
-        ' The one-click button sits on the registry tab's start panel, which a registry scan hides.
+        ' The one-click button stays reachable when a registry scan has hidden the start panel.
         f.TabControl1.SelectedIndex = 0
-        f.Panel1.Visible = True
+        f.Panel1.Visible = False
         f.Button15.PerformClick()
         Dim f6 As Form6 = Global.ALNOTOR.My.MyProject.Forms.Form6
         Try
