@@ -1179,7 +1179,7 @@ Public Class Form12
         LastF12LV1Column = 2
         For Each direct As String In My.Computer.FileSystem.GetDirectories(path).Select(Function(d) d.Replace("/", "\"))
             Application.DoEvents()
-            If Not InStr(LCase(direct), LCase("Restore")) Then
+            If InStr(LCase(direct), LCase("Restore")) = 0 Then
                 ' InStr returns a position, and Or of the two positions is nonzero when either
                 ' name part occurs.
                 If InStr(LCase(direct), LCase("\Reg_Backup_")) Or InStr(LCase(direct), LCase("\RollBack")) Then
@@ -1208,7 +1208,7 @@ Public Class Form12
         AddItem1("", "", "", "", "lv_clearJ")
         For Each direct As String In My.Computer.FileSystem.GetDirectories(path).Select(Function(d) d.Replace("/", "\"))
             Application.DoEvents()
-            If Not InStr(LCase(direct), LCase("Restore")) Then
+            If InStr(LCase(direct), LCase("Restore")) = 0 Then
                 If InStr(LCase(direct), LCase("\Reg_Backup_")) Or InStr(LCase(direct), LCase("\RollBack")) Then
                     If InitFileEX(direct & "\Backup.inf") = True Then
                         ListViewName1 = ListView1
