@@ -23,6 +23,8 @@ Partial Class Form1
     ''' </summary>
     Public Sub GetSet1()
         SettingAPP(0) = Conf("Language", "Name", "English [Default]")
+        ' The registered window title (Form10 sets it); 10 characters or fewer mean registered.
+        SettingAPP(49) = "ALNOTOR"
         SettingAPP(46) = ConfFlag("UI", "SaveWinS", "0")
         SettingAPP(47) = Conf("UI", "WC", "0")
         SettingAPP(48) = Conf("UI", "BC", "0")
@@ -280,7 +282,7 @@ Partial Class Form1
 
     ''' <summary>
     ''' The tool strip items and count labels of tab TabIndex: select/deselect on the check lists
-    ''' (0-3), delete on 0-5, refresh on 0 and 3-5, add on the startup tab, one filter per list
+    ''' (0-3), delete on 0-5, refresh on 0, 1 and 3-5, add on the startup tab, one filter per list
     ''' (1 registry, 2 disk, 3 history, 4 startup), counts in label 1 (registry), 2 (disk) or 5.
     ''' </summary>
     Public Sub SetCTRL(ByVal TabIndex As Integer)
@@ -294,7 +296,7 @@ Partial Class Form1
         ToolStripSeparator1.Visible = ToolStripButton5.Visible And t <> 3 And t <> 5
         ToolStripButton1.Visible = t >= 0 And t <= 5
         ToolStripSeparator2.Visible = ToolStripButton1.Visible
-        ToolStripButton3.Visible = t = 0 Or (t >= 3 And t <= 5)
+        ToolStripButton3.Visible = t = 0 Or t = 1 Or (t >= 3 And t <= 5)
         ToolStripButton4.Visible = t = 4
         ToolStripSeparator3.Visible = ToolStripButton3.Visible
         ToolStripSeparator4.Visible = ToolStripButton3.Visible Or ToolStripButton1.Visible

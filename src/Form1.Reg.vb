@@ -358,6 +358,7 @@ Partial Class Form1
     ''' key with everything below it, or the one value. A file of an earlier pass is added to.
     ''' </summary>
     Public Sub CreateBackupAutomatic()
+        Form2.ProgressBar1.Value = 0 ' Form6 reuses the bar without resetting it
         If ListView1.CheckedItems.Count = 0 Then Exit Sub
         If InitFileEX(AppPath(False) & "Backup") = False Then IO.Directory.CreateDirectory(AppPath(False) & "Backup")
         If InitFileEX(vBackUPpath) = False Then

@@ -112,6 +112,7 @@ Public Class Form1
             If CheckHardware(sGetINI(LPatch, "Data", "HardwareKey", ""), Key) Is Nothing Then
                 DeleteItemsErr = False
                 LinkLabel2.Visible = False
+                SettingAPP(45) = User
                 If SettingAPP(49) <> "" Then Text = SettingAPP(49)
                 Exit Sub
             End If

@@ -184,4 +184,28 @@ Public Class RegistryCleanerTests
         Assert.Same(f.ListView1, run.ListView)
     End Sub
 
+    <Fact>
+    Public Sub ASecondFixFromTheOneClickWindowStartsForm2sBarAgain()
+        Dim f = Start()
+        Dim bar = Global.ALNOTOR.My.MyProject.Forms.Form2.ProgressBar1
+        vBackUPpath = AppPath() & "Backup\Registry Cleaner [ID RegCleanerTestTwice].Backup"
+        Try
+            For Each n In {"One", "Two"}
+                Put(CU, CV & "Run", "RegCleanerTest" & n, "C:\RegCleanerTest\" & n & ".exe")
+                f.ScanRegistry()
+                f.ToolStripMenuItem12.PerformClick()
+                For Each i As ListViewItem In f.ListView1.Items
+                    i.Checked = i.SubItems(1).Text.StartsWith("RegCleanerTest")
+                Next
+                ' What Form6 does: maximum = checked x 2, the value left as it was; the backup is the first half.
+                bar.Maximum = f.AutoScanErrInitCheck.CheckedItems.Count * 2
+                f.CreateBackupAutomatic()
+                Assert.Equal(bar.Maximum \ 2, bar.Value)
+                f.DeleteErrors()
+            Next
+        Finally
+            File.Delete(vBackUPpath)
+        End Try
+    End Sub
+
 End Class
