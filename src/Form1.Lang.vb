@@ -57,14 +57,9 @@ Partial Class Form1
                 If n > 0 Then c.Text = LanguageBD(n)
             Next
         Next
-        ToolStripLabel1.Text = LanguageBD(161) & " " & ListView1.Items.Count & " | " & LanguageBD(162) & " " & ListView1.CheckedItems.Count
-        ToolStripLabel2.Text = LanguageBD(164) & " " & ListView9.Items.Count
-        Select Case TabControl1.SelectedIndex
-            Case 2 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView7.Items.Count & " | " & LanguageBD(162) & " " & ListView7.CheckedItems.Count
-            Case 3 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView3.Items.Count
-            Case 4 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView4.Items.Count
-            Case 5 : ToolStripLabel5.Text = LanguageBD(164) & " " & ListView5.Items.Count
-        End Select
+        UpdateRegCount()
+        UpdateDCInfo()
+        ShowListCount()
         ' Widths follow the texts.
         If SettingAPP(51) = "1" Then
             Dim Links() As LinkLabelEx = {LinkLabelEx1, LinkLabelEx2, LinkLabelEx3, LinkLabelEx4, LinkLabelEx5, LinkLabelEx6, LinkLabelEx7}
