@@ -8,4 +8,5 @@ dotnet build stubs/WebServer/WebServer.vbproj -nologo -v q
 dotnet build stubs/Regedit/Regedit.vbproj -nologo -v q
 dotnet build tests/ALNOTOR.Tests.vbproj -nologo -v q
 bash stubs/native/build.sh src/bin/Debug/net48 tests/bin/Debug/net48
-xvfb-run -a dotnet test tests/ALNOTOR.Tests.vbproj --no-build --logger "console;verbosity=normal"
+# The test host (mono) runs with the stand-in preloaded, so its own file calls reach the drives of ALNOTOR_DRIVES.
+xvfb-run -a dotnet test tests/ALNOTOR.Tests.vbproj --no-build --logger "console;verbosity=normal" -- "RunConfiguration.EnvironmentVariables.LD_PRELOAD=$PWD/tests/bin/Debug/net48/libwinstub.so"

@@ -10,6 +10,7 @@ Module ApiFindF
     Public Const INVALID_HANDLE_VALUE = -1
 
     Public Declare Function GetLogicalDrives Lib "kernel32" () As Long
+    Public Declare Function GetDriveType Lib "kernel32" Alias "GetDriveTypeA" (ByVal nDrive As String) As Integer
 
     Private Declare Auto Function FindFirstFile Lib "kernel32.dll" (
             ByVal lpFileName As String,

@@ -65,7 +65,10 @@ Partial Class Form1
         If AllEx Is Nothing Then AllEx = {".exe", ".dll", ".com", ".bat", ".cmd", ".ocx", ".cpl", ".sys"}
         If SysWinPath Is Nothing Then SysWinPath = Environment.SystemDirectory
         If VStoreP Is Nothing Then VStoreP = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\VirtualStore\"
-        If AllDrv Is Nothing Then AllDrv = (From d In IO.DriveInfo.GetDrives Where d.DriveType = IO.DriveType.Fixed Select LCase(Strings.Left(d.Name, 2))).ToArray
+        If AllDrv Is Nothing Then
+            Dim Mask As Long = GetLogicalDrives()
+            AllDrv = (From i In Enumerable.Range(0, 26) Where (Mask And (1L << i)) <> 0 AndAlso GetDriveType(Chr(97 + i) & ":\") = 3 Select Chr(97 + i) & ":").ToArray
+        End If
         GetIgnore(AppPath(False) & "Data\RegIgnore.jc", IgnoredLoad.InMemory, 0)
         ListView1.Items.Clear() : RegAll.Clear() : RegSeen.Clear()
         ListView1.Visible = False : Panel1.Visible = True

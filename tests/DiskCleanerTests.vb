@@ -2,9 +2,7 @@
 ''' Disk cleaner, tab 1 of the main window: scan the database folders and a drive, ignore, clean.
 ''' The database's special folders (%WINDOWS%, %INTERNET_CACHE%) resolve under ALNOTOR_FOLDERS and
 ''' %TEMP% is the environment variable, so both point into a scratch folder here. The scanned drive
-''' is that folder too: its entry is keyed by the folder instead of a letter, because MONO_IOMAP
-''' strips drive letters from the program's own file calls (the in-use check), so a letter that
-''' ALNOTOR_DRIVES maps elsewhere than "/" lists nothing.
+''' is C:, which ALNOTOR_DRIVES maps to the folder's "drive".
 ''' </summary>
 Public Class DiskCleanerTests
     Implements IDisposable
@@ -14,6 +12,7 @@ Public Class DiskCleanerTests
     Private ReadOnly IgnSaved As Byte()
     Private ReadOnly OldFolders As String = Environment.GetEnvironmentVariable("ALNOTOR_FOLDERS")
     Private ReadOnly OldTemp As String = Environment.GetEnvironmentVariable("TEMP")
+    Private ReadOnly OldDrives As String = Environment.GetEnvironmentVariable("ALNOTOR_DRIVES")
     Private ReadOnly OldList() As String = ScanDiskList, OldChecks() As String = CType(ScanFileTypeCheck.Clone, String())
 
     Public Sub New()
@@ -21,6 +20,7 @@ Public Class DiskCleanerTests
         File.Delete(IgnFile)
         Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", Root)
         Environment.SetEnvironmentVariable("TEMP", Root & "/usertemp")
+        Environment.SetEnvironmentVariable("ALNOTOR_DRIVES", "C=" & Root & "/drive")
         Put("WINDOWS/Temp/a.tmp", 100)
         Directory.CreateDirectory(Root & "/WINDOWS/Temp/sub/empty")
         Put("WINDOWS/Logs/x.log", 200)
@@ -38,6 +38,7 @@ Public Class DiskCleanerTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", OldFolders)
         Environment.SetEnvironmentVariable("TEMP", OldTemp)
+        Environment.SetEnvironmentVariable("ALNOTOR_DRIVES", OldDrives)
         ScanDiskList = OldList : ScanFileTypeCheck = OldChecks
         writeINI(AppPath() & ConfPatch, "DBapp", "WIN2", "", True)
         GetDB()
@@ -50,21 +51,21 @@ Public Class DiskCleanerTests
         File.WriteAllBytes(Root & "/" & name, New Byte(size - 1) {})
     End Sub
 
-    ''' <summary>The main window on tab 1; applications, drives and the scratch drive switched on as Form14 does, every file type too.</summary>
+    ''' <summary>The main window on tab 1; applications, drives and drive C: switched on as Form14 does, every file type too.</summary>
     Private Function Start() As Form1
         Dim f As Form1 = TestApp.Start()
         f.TabControl1.SelectedIndex = 1
         f.GetSet3()
-        ScanDiskList = {Replace(ScanDiskList(0), "|0|", "|1|"), Replace(ScanDiskList(1), "|0|", "|1|"), Root & "/drive|1|Scratch"}
+        ScanDiskList = ScanDiskList.Select(Function(d) Replace(d, "|0|", "|1|")).ToArray
         For i As Integer = 0 To UBound(ScanFileTypeCheck)
             ScanFileTypeCheck(i) = "1"
         Next
         Return f
     End Function
 
-    ''' <summary>Listed rows below Root as "category|path|size tag", the path relative and with "/".</summary>
+    ''' <summary>Listed rows below Root as "category|path|size tag", the path relative and with "/" (drive C: as "drive").</summary>
     Private Function Rows(ByVal f As Form1) As List(Of String)
-        Return f.ListView9.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text.Replace("\", "/") & "|" & CStr(i.Tag)).
+        Return f.ListView9.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text.Replace("C:\", Root & "/drive/").Replace("\", "/") & "|" & CStr(i.Tag)).
             Where(Function(s) s.Contains(Root)).Select(Function(s) s.Replace(Root & "/", "")).OrderBy(Function(s) s).ToList
     End Function
 
@@ -109,7 +110,7 @@ Public Class DiskCleanerTests
         Dim f = Start()
         f.ScanDisk()
         f.ToolStripButton6.PerformClick()
-        For Each n As String In {"a.tmp", "x.log", "sub/empty", "broken.lnk", "u.tmp"}
+        For Each n As String In {"a.tmp", "x.log", "sub/empty", "broken.lnk", "u.tmp", "sub/t.tmp"}
             Row(f, n).Checked = True
         Next
         Dim t As New Timer With {.Interval = 100}
@@ -121,14 +122,14 @@ Public Class DiskCleanerTests
             t.Start()
             f.ToolStripButton1.PerformClick()
         End Using
-        For Each n As String In {"WINDOWS/Temp/a.tmp", "WINDOWS/Logs/x.log", "STARTMENU/Programs/broken.lnk"}
+        For Each n As String In {"WINDOWS/Temp/a.tmp", "WINDOWS/Logs/x.log", "STARTMENU/Programs/broken.lnk", "drive/sub/t.tmp"}
             Assert.False(File.Exists(Root & "/" & n), n)
         Next
         Assert.False(Directory.Exists(Root & "/WINDOWS/Temp/sub/empty"))
         Assert.True(File.Exists(Root & "/INTERNET_CACHE/c.dat") And File.Exists(Root & "/drive/old.bak"))
         Assert.True(File.Exists(Root & "/usertemp/u.tmp"))
         Assert.True(Row(f, "u.tmp").Checked)
-        Assert.Equal(4, Rows(f).Count)
+        Assert.Equal(3, Rows(f).Count)
         Assert.Equal(f.ListView9.Items.Cast(Of ListViewItem).Sum(Function(i) Val(i.Tag)), f.DiskClrAllsize)
     End Sub
 

@@ -12,28 +12,36 @@ Public Class OneClickScheduleTests
     Private ReadOnly Junk As String = Root & "/WINDOWS/Temp/oneclick.tmp"
     Private ReadOnly OldFolders As String = Environment.GetEnvironmentVariable("ALNOTOR_FOLDERS")
     Private ReadOnly OldTemp As String = Environment.GetEnvironmentVariable("TEMP")
+    Private ReadOnly OldDrives As String = Environment.GetEnvironmentVariable("ALNOTOR_DRIVES")
     Private ReadOnly Conf As String = AppPath() & ConfPatch
     Private ReadOnly ConfSaved As Byte() = If(File.Exists(AppPath() & ConfPatch), File.ReadAllBytes(AppPath() & ConfPatch), Nothing)
 
     Public Sub New()
         Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", Root)
         Environment.SetEnvironmentVariable("TEMP", Root & "/usertemp")
+        ' Drive C: is the scratch folder's "c", with junk and one program that exists.
+        Environment.SetEnvironmentVariable("ALNOTOR_DRIVES", "C=" & Root & "/c")
         Directory.CreateDirectory(Path.GetDirectoryName(Junk))
         File.WriteAllBytes(Junk, New Byte(99) {})
+        Directory.CreateDirectory(Root & "/c/OneClickTest")
+        File.WriteAllBytes(Root & "/c/OneClickTest/drive.tmp", New Byte(9) {})
+        File.WriteAllText(Root & "/c/OneClickTest/ok.exe", "")
         ' Flushed, so a program started from here sees them too.
         Using k As RegistryKey = Registry.CurrentUser.CreateSubKey(RunKey)
-            k.SetValue("OneClickTest", "C:\OneClickTest\gone.exe /min") : k.Flush()
+            k.SetValue("OneClickTest", "C:\OneClickTest\gone.exe /min")
+            k.SetValue("OneClickTestOk", "C:\OneClickTest\ok.exe") : k.Flush()
         End Using
         Using k As RegistryKey = Registry.CurrentUser.CreateSubKey(RunMRU)
             k.SetValue("oc", "oneclicktest.exe\1") : k.Flush()
         End Using
         ' Settings as the settings window writes them (Form6 reloads them): registry, the startup
-        ' category only, with paths on missing drives counted; disk, the applications' folders; history, the Run list.
+        ' category only, paths on removable drives ignored as by default; disk, the applications' folders and drive C:; history, the Run list.
         For Each k As String In {"ActiveX/Com", "FileType", "AppPath", "StartUP", "SharedDll", "Uninstall", "HistoryList", "StartMenu", "Font", "Help", "Sound", "DeepScan", "IgnoredRemovableDrives"}
-            writeINI(Conf, "ScanRegSetting", k, If(k = "StartUP", "1", "0"), False)
+            writeINI(Conf, "ScanRegSetting", k, If(k = "StartUP" Or k = "IgnoredRemovableDrives", "1", "0"), False)
         Next
-        writeINI(Conf, "DiskCleaner", "soft", "1", False)
-        writeINI(Conf, "DiskCleaner", "drives", "0", False)
+        For Each k As String In {"soft", "drives", "C:"}
+            writeINI(Conf, "DiskCleaner", k, "1", False)
+        Next
         For i As Integer = 0 To 16
             writeINI(Conf, "History", i.ToString, If(i = 1, "1", "0"), False)
         Next
@@ -41,12 +49,14 @@ Public Class OneClickScheduleTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Registry.CurrentUser.CreateSubKey(RunKey).DeleteValue("OneClickTest", False)
+        Registry.CurrentUser.CreateSubKey(RunKey).DeleteValue("OneClickTestOk", False)
         Registry.CurrentUser.CreateSubKey(RunMRU).DeleteValue("oc", False)
         If ConfSaved Is Nothing Then File.Delete(Conf) Else File.WriteAllBytes(Conf, ConfSaved)
         Dim f As Form1 = TestApp.Start()
         f.GetSet2() : f.GetSet3() : f.GetSet4() : f.GetSet9() : f.GetSet10()
         Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", OldFolders)
         Environment.SetEnvironmentVariable("TEMP", OldTemp)
+        Environment.SetEnvironmentVariable("ALNOTOR_DRIVES", OldDrives)
         Directory.Delete(Root, True)
     End Sub
 
@@ -84,13 +94,16 @@ Public Class OneClickScheduleTests
             Assert.True(f6.Timer2.Enabled)
             Assert.True(f6.Label3.Visible)
             Assert.True(Has(f.ListView1, "oneclicktest/gone.exe"))
+            Assert.False(Has(f.ListView1, "oneclicktest/ok.exe"))
             Assert.True(Has(f.ListView9, "WINDOWS/Temp/oneclick.tmp"))
+            Assert.True(Has(f.ListView9, "C:/OneClickTest/drive.tmp"))
             Assert.True(Has(f.ListView7, "oneclicktest.exe"))
             WaitForRun()
             Assert.Equal(3, CurAutoOperation)
             Assert.Null(Registry.CurrentUser.OpenSubKey(RunKey).GetValue("OneClickTest"))
+            Assert.NotNull(Registry.CurrentUser.OpenSubKey(RunKey).GetValue("OneClickTestOk"))
             Assert.Null(Registry.CurrentUser.OpenSubKey(RunMRU).GetValue("oc"))
-            Assert.False(File.Exists(Junk))
+            Assert.False(File.Exists(Junk) Or File.Exists(Root & "/c/OneClickTest/drive.tmp"))
             Assert.Contains("OneClickTest", File.ReadAllText(PathForOneBackF))
             File.Delete(PathForOneBackF)
         Finally

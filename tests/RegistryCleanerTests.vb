@@ -9,9 +9,15 @@ Public Class RegistryCleanerTests
     Private ReadOnly Made As New List(Of Tuple(Of RegistryKey, String, String))
     Private ReadOnly IgnFile As String = AppPath() & "Data\RegIgnore.jc"
     Private ReadOnly IgnSaved As Byte()
+    ' Drive C: is a scratch folder holding the one target that exists.
+    Private ReadOnly DriveC As String = Path.Combine(Path.GetTempPath(), "alnotor-reg-" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly OldDrives As String = Environment.GetEnvironmentVariable("ALNOTOR_DRIVES")
 
     Public Sub New()
         If File.Exists(IgnFile) Then IgnSaved = File.ReadAllBytes(IgnFile)
+        Directory.CreateDirectory(DriveC & "/RegCleanerTest")
+        File.WriteAllText(DriveC & "/RegCleanerTest/ok.exe", "")
+        Environment.SetEnvironmentVariable("ALNOTOR_DRIVES", "C=" & DriveC)
     End Sub
 
     ''' <summary>Writes a value; Cleanup removes the value, or the key Own when given.</summary>
@@ -33,16 +39,18 @@ Public Class RegistryCleanerTests
             End If
         Next
         If IgnSaved Is Nothing Then File.Delete(IgnFile) Else File.WriteAllBytes(IgnFile, IgnSaved)
+        Environment.SetEnvironmentVariable("ALNOTOR_DRIVES", OldDrives)
+        Directory.Delete(DriveC, True)
     End Sub
 
-    ''' <summary>The main window on tab 0 with every category switched on (the free edition keeps two off).</summary>
+    ''' <summary>The main window on tab 0 with every category switched on (the free edition keeps two off), the other options as their defaults.</summary>
     Private Shared Function Start() As Form1
         Dim f As Form1 = TestApp.Start()
         f.TabControl1.SelectedIndex = 0
         For i As Integer = 4 To 15
             SettingAPP(i) = "1"
         Next
-        IgnRemDrvs = 0 : IgnWFullPath = 0 : IgnLogFPATH = 0
+        IgnRemDrvs = 1 : IgnWFullPath = 0 : IgnLogFPATH = 1
         Return f
     End Function
 
@@ -55,7 +63,7 @@ Public Class RegistryCleanerTests
     Public Sub ScanListsExactlyTheBrokenEntriesUnderTheirCategories()
         Dim f = Start()
         Put(CU, CV & "Run", "RegCleanerTestBad", "C:\RegCleanerTest\gone.exe /min")
-        Put(CU, CV & "Run", "RegCleanerTestOk", "/usr/bin/env")
+        Put(CU, CV & "Run", "RegCleanerTestOk", "C:\RegCleanerTest\ok.exe")
         Put(CR, "CLSID\{5E6F0001-0000-4000-8000-0000000000C1}\InprocServer32", "", "C:\RegCleanerTest\gone.dll", "CLSID\{5E6F0001-0000-4000-8000-0000000000C1}")
         Put(CR, "CLSID\{5E6F0001-0000-4000-8000-0000000000C2}\InprocServer32", "", "%SystemRoot%\regcleanertest.dll", "CLSID\{5E6F0001-0000-4000-8000-0000000000C2}")
         Put(CR, "RegCleanerTest.Missing\CLSID", "", "{5E6F0001-0000-4000-8000-0000000000C3}", "RegCleanerTest.Missing")
@@ -157,11 +165,11 @@ Public Class RegistryCleanerTests
         Put(LM, "SOFTWARE\Microsoft\Windows\Help", "RegCleanerTest.hlp", "C:\RegCleanerTest\")
         Put(CU, CV & "Run", "RegCleanerTestDrive", "Q:\RegCleanerTest\removable.exe")
         f.ScanRegistry()
+        Assert.Equal({"11|hkey_local_machine\software\microsoft\windows\help|regcleanertest.hlp|c:\regcleanertest\regcleanertest.hlp"}, Rows(f))
+        IgnRemDrvs = 0
+        f.ScanRegistry()
         Assert.Equal({"11|hkey_local_machine\software\microsoft\windows\help|regcleanertest.hlp|c:\regcleanertest\regcleanertest.hlp",
                       "5|hkey_current_user\" & LCase(CV) & "run|regcleanertestdrive|q:\regcleanertest\removable.exe"}, Rows(f))
-        IgnRemDrvs = 1
-        f.ScanRegistry()
-        Assert.Empty(Rows(f, "removable"))
     End Sub
 
     <Fact>

@@ -19,9 +19,18 @@
  *           Symbolic links are listed as reparse points and never as folders, so a scan does not
  *           loop. Dot files are hidden, files without owner write permission are read-only.
  * Paths:    "\" becomes "/". A drive path "X:\dir" becomes <root of X>/dir, where the roots come
- *           from the setting ALNOTOR_DRIVES, e.g. ALNOTOR_DRIVES="C=/srv/c;D=/mnt/data".
+ *           from the setting ALNOTOR_DRIVES, e.g. ALNOTOR_DRIVES="C=/srv/c;D=/mnt/data"; as on
+ *           Windows, its names are found whatever their case.
  *           Unset or empty: C is "/" and no other letter exists. GetLogicalDrives gives the
  *           letters of that setting as a bit mask (bit 0 = A).
+ * kernel32  GetDriveTypeA: DRIVE_FIXED (3) for a letter of ALNOTOR_DRIVES, DRIVE_NO_ROOT_DIR (1)
+ *           for any other.
+ * libc      Preloaded into the mono process (LD_PRELOAD=libwinstub.so), the calls Mono makes on
+ *           paths (stat, lstat, open, access, opendir, unlink, rmdir, mkdir, rename, chmod, utime,
+ *           utimes, readlink) see a drive component "X:\", "X:/" or a closing "X:", at the start of
+ *           the path or right after a "/" (Mono turns "C:\dir\file" into "<current folder>/C:\dir\file"),
+ *           as a drive path: from the letter on it becomes <root of X>/dir/file as above. A letter
+ *           not in ALNOTOR_DRIVES stays as it is, so nothing is found there.
  * kernel32  CreateFileA (HddSN's "Declare Auto ... CreateFile" binds the A name on Mono): there are
  *           no Windows devices here, so "\\.\PhysicalDriveN" and every other "\\.\" name fail
  *           (INVALID_HANDLE_VALUE, ERROR_FILE_NOT_FOUND) and HddSN reads no disk identity. No mapped
@@ -43,10 +52,12 @@
 #include <dirent.h>
 #include <dlfcn.h>
 #include <errno.h>
+#include <fcntl.h>
 #include <iconv.h>
 #include <limits.h>
 #include <locale.h>
 #include <pthread.h>
+#include <stdarg.h>
 #include <stddef.h>
 #include <stdint.h>
 #include <stdio.h>
@@ -54,6 +65,9 @@
 #include <string.h>
 #include <strings.h>
 #include <sys/stat.h>
+#include <sys/time.h>
+#include <unistd.h>
+#include <utime.h>
 #include <wctype.h>
 
 #define EXPORT __attribute__((visibility("default")))
@@ -83,15 +97,19 @@ static int drive_root(char d, char *out, size_t n)
     return 0;
 }
 
+static void fold_case(char *path, size_t skip);
+
 /* Turns a Windows path into a path of this machine (see the top of the file). */
 static int map_path(const char *in, char *out, size_t n)
 {
     char root[PATH_MAX] = "";
-    size_t len;
+    size_t len = 0;
     char *p;
+    int drive = 0;
     if (!in)
         return 0;
     if (isalpha((unsigned char)in[0]) && in[1] == ':') {
+        drive = 1;
         if (!drive_root(in[0], root, sizeof root))
             return 0;
         in += 2;
@@ -108,7 +126,61 @@ static int map_path(const char *in, char *out, size_t n)
             *p = '/';
     if (!*out)
         strcpy(out, "/");
+    if (drive)
+        fold_case(out, len);
     return 1;
+}
+
+/* Mono's form of a drive path ("<current folder>/C:\dir", or "<current folder>/C:" for the folder of
+   "C:\file") mapped into out; other paths as they are. */
+static const char *drive_path(const char *in, char *out, size_t n)
+{
+    const char *p;
+    for (p = in ? strchr(in, ':') : NULL; p; p = strchr(p + 1, ':'))
+        if (p > in && isalpha((unsigned char)p[-1]) && (p - 1 == in || p[-2] == '/')
+            && (p[1] == '\\' || p[1] == '/' || !p[1]))
+            return map_path(p - 1, out, n) ? out : in;
+    return in;
+}
+
+/* Calls the libc function that the preloaded one of the same name stands before. */
+#define REAL(name)                                                                             \
+    static __typeof__(name) *real;                                                           \
+    char buf[PATH_MAX];                                                                        \
+    if (!real)                                                                                 \
+        real = (__typeof__(name) *)dlsym(RTLD_NEXT, #name)
+#define PATHCALL(name, ...) REAL(name); return real(drive_path(path, buf, sizeof buf), ##__VA_ARGS__)
+
+EXPORT int stat(const char *path, struct stat *st) { PATHCALL(stat, st); }
+EXPORT int lstat(const char *path, struct stat *st) { PATHCALL(lstat, st); }
+EXPORT int access(const char *path, int mode) { PATHCALL(access, mode); }
+EXPORT int mkdir(const char *path, mode_t mode) { PATHCALL(mkdir, mode); }
+EXPORT int chmod(const char *path, mode_t mode) { PATHCALL(chmod, mode); }
+EXPORT int utime(const char *path, const struct utimbuf *t) { PATHCALL(utime, t); }
+EXPORT int utimes(const char *path, const struct timeval t[2]) { PATHCALL(utimes, t); }
+EXPORT ssize_t readlink(const char *path, char *out, size_t n) { PATHCALL(readlink, out, n); }
+
+EXPORT DIR *opendir(const char *path) { PATHCALL(opendir); }
+EXPORT int unlink(const char *path) { PATHCALL(unlink); }
+EXPORT int rmdir(const char *path) { PATHCALL(rmdir); }
+
+EXPORT int open(const char *path, int flags, ...)
+{
+    va_list ap;
+    mode_t mode = 0;
+    if (flags & (O_CREAT | O_TMPFILE)) {
+        va_start(ap, flags);
+        mode = va_arg(ap, mode_t);
+        va_end(ap);
+    }
+    PATHCALL(open, flags, mode);
+}
+
+EXPORT int rename(const char *from, const char *to)
+{
+    char buf2[PATH_MAX];
+    REAL(rename);
+    return real(drive_path(from, buf, sizeof buf), drive_path(to, buf2, sizeof buf2));
 }
 
 /* ------------------------------------------------------------------ text helpers */
@@ -216,6 +288,40 @@ static int name_eq(const char *a, size_t alen, const char *name)
         if (!same_cp(next_cp(&a, ae), next_cp(&name, ne)))
             return 0;
     return a == ae && name == ne;
+}
+
+/* Names on a drive are not case-sensitive, as on Windows: each part of path after its first skip
+   bytes that is not there as written takes the name of the entry of its folder that differs from
+   it in case only. Parts with wildcards stay as they are. */
+static void fold_case(char *path, size_t skip)
+{
+    char *p = path + skip, *end, keep;
+    struct stat st;
+    struct dirent *e;
+    DIR *d;
+    int found;
+    while (*p == '/') {
+        end = strchrnul(++p, '/');
+        keep = *end;
+        *end = 0;
+        found = end == p || strpbrk(p, "*?") || lstat(path, &st) == 0;
+        if (!found) {
+            p[-1] = 0;
+            d = opendir(*path ? path : "/");
+            p[-1] = '/';
+            while (d && !found && (e = readdir(d)) != NULL)
+                if (strlen(e->d_name) == (size_t)(end - p) && name_eq(p, end - p, e->d_name)) {
+                    memcpy(p, e->d_name, end - p);
+                    found = 1;
+                }
+            if (d)
+                closedir(d);
+        }
+        *end = keep;
+        if (!found)
+            return;
+        p = end;
+    }
 }
 
 /* ------------------------------------------------------------------ INI files */
@@ -683,6 +789,13 @@ EXPORT int64_t GetLogicalDrives(void)
         if (drive_root((char)('A' + i), root, sizeof root))
             mask |= (int64_t)1 << i;
     return mask;
+}
+
+EXPORT uint32_t GetDriveTypeA(const char *root)
+{
+    char dir[PATH_MAX];
+    return root && isalpha((unsigned char)root[0]) && root[1] == ':'
+        && drive_root(root[0], dir, sizeof dir) ? 3 : 1;
 }
 
 /* ------------------------------------------------------------------ devices */
