@@ -530,7 +530,8 @@ Public Class Form15
 
                     End If
                 Else
-                    SaveRegBackUP(vBackUPpath, Me.ListView6.Items(ir).Text, True, Me.ListView6.Items(ir).SubItems.Item(1).Text, Me.ListView6.Items(ir).SubItems.Item(2).Text, False, 0)
+                    ' A multi-string is shown with its parts joined by ", "; the backup keeps them joined by "‡|‡".
+                    SaveRegBackUP(vBackUPpath, Me.ListView6.Items(ir).Text, True, Me.ListView6.Items(ir).SubItems.Item(1).Text, If(LCase(Me.ListView6.Items(ir).SubItems.Item(3).Text) = "multistring", Replace(Me.ListView6.Items(ir).SubItems.Item(2).Text, ", ", "‡|‡"), Me.ListView6.Items(ir).SubItems.Item(2).Text), False, 0)
                     VVER = 1
                 End If
                 ' Counts rises for every checked row, including keys left out above.

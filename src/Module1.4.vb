@@ -119,6 +119,7 @@ Partial Module Module1
                         ret = "Data"
                 End Select
                 Form7.ListView1.Items(Form7.ListView1.Items.Count - 1).SubItems.Add(CStr(1)).Text = ret
+                Form7.ListView1.Items(Form7.ListView1.Items.Count - 1).Tag = [Type]
             Else
                 Form7.ListView1.Items.Add(Value, 3)
                 Form7.ListView1.Items(Form7.ListView1.Items.Count - 1).SubItems.Add(CStr(1)).Text = LanguageBD(295)

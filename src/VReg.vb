@@ -3,8 +3,8 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Walks a registry key and raises SearchFound for every key name, value name or value data that
-''' matches SearchString ("" matches everything). DoSearch returns when the walk is done and keeps
-''' the window answering meanwhile; StopSearch ends it early.
+''' matches SearchString ("" matches everything, "*" any run of characters). DoSearch returns when
+''' the walk is done and keeps the window answering meanwhile; StopSearch ends it early.
 ''' </summary>
 Public Class VReg
 
@@ -47,7 +47,14 @@ Public Class VReg
 
     Public Sub DoSearch()
         StopNow = False
-        If SearchFlags And SEARCH_FLAGS.WHOLE_STRING Then WordRx = New Regex("(?<!\w)" & Regex.Escape(SearchString) & "(?!\w)", RegexOptions.IgnoreCase) Else WordRx = Nothing
+        If SearchString.Contains("*") Then
+            ' "*" stands for any run of characters; the text then matches a whole name or data.
+            WordRx = New Regex("^" & Regex.Escape(SearchString).Replace("\*", ".*") & "$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        ElseIf SearchFlags And SEARCH_FLAGS.WHOLE_STRING Then
+            WordRx = New Regex("(?<!\w)" & Regex.Escape(SearchString) & "(?!\w)", RegexOptions.IgnoreCase)
+        Else
+            WordRx = Nothing
+        End If
         Dim hive As RegistryHive = CType(RootKey, RegistryHive)
         Try
             Using root As RegistryKey = RegistryKey.OpenBaseKey(hive, RegistryView.Default)

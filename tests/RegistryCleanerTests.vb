@@ -108,6 +108,28 @@ Public Class RegistryCleanerTests
     End Sub
 
     <Fact>
+    Public Sub AnEntryAddedInTheIgnoreListKeepsItsTypeWhenAnotherIsRemovedThere()
+        Dim f = Start()
+        File.Delete(IgnFile)
+        AddInIgnore(IgnFile, "HKEY_CURRENT_USER\Software\RegCleanerTestOld", "1", False, False, 0)
+        Put(CU, CV & "Run", "RegCleanerTestAdded", "C:\RegCleanerTest\added.exe")
+        CurentIgnoreType = 0
+        Dim w As Form7 = Global.ALNOTOR.My.MyProject.Forms.Form7
+        w.Show()
+        Try
+            w.TextBox1.Text = "C:\RegCleanerTest\added.exe"
+            w.RadioButton3.Checked = True
+            w.ToolStripButton4.PerformClick()
+            w.ListView1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text.EndsWith("RegCleanerTestOld")).Checked = True
+            w.ToolStripButton1.PerformClick()
+        Finally
+            w.Close()
+        End Try
+        f.ScanRegistry()
+        Assert.Empty(Rows(f, "added.exe"))
+    End Sub
+
+    <Fact>
     Public Sub FixRemovesTheCheckedEntriesAndItsBackupRestoresThem()
         Dim f = Start()
         Dim clsid As String = "CLSID\{5E6F0001-0000-4000-8000-0000000000F1}"
