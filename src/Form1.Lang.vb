@@ -159,7 +159,7 @@ Partial Class Form1
         t(152) = "No"
         t(154) = "Path:"
         t(155) = "Name:"
-        t(156) = "Scheduled scan is running"
+        t(156) = "Scan is running"
         t(158) = "Key"
         t(159) = "Value name"
         t(160) = "Value data"

@@ -180,6 +180,7 @@ Public Class Form1
         ShowUPDwindow = 1
         FormUPDloadType = 1
         Form13.ShowDialog(Me)
+        Form13.Dispose()
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked

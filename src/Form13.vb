@@ -278,11 +278,7 @@ Public Class Form13
                     curDownFile = "ok"
                     If ErrDownload = 0 Then
                         My.Computer.FileSystem.RenameFile(AppPath(True) & Process.GetCurrentProcess.ProcessName & ".exe", Process.GetCurrentProcess.ProcessName & ".exe.old")
-                        If AppArch = 1 Then
-                            My.Computer.FileSystem.RenameFile(AppPath(True) & Process.GetCurrentProcess.ProcessName & "_arm.exe.Update", Process.GetCurrentProcess.ProcessName & ".exe")
-                        Else
-                            My.Computer.FileSystem.RenameFile(AppPath(True) & Process.GetCurrentProcess.ProcessName & ".exe.Update", Process.GetCurrentProcess.ProcessName & ".exe")
-                        End If
+                        My.Computer.FileSystem.RenameFile(Replace(AppPath(True) & "\" & FileListToDownload(i), "\\", "\") & ".Update", Process.GetCurrentProcess.ProcessName & ".exe")
 
                     End If
                 Else

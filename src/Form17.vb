@@ -104,6 +104,7 @@ Public Class Form17
             logincookie = cookieJar
             Dim srm As New StreamReader(myHttpWebResponse.GetResponseStream())
             Dim sstr As String = srm.ReadToEnd()
+            srm.Close() : myHttpWebResponse.Close()
             Dly1 = 0
             RichTextBox1.Clear()
             sstr = Replace(sstr, "|:|", ";")

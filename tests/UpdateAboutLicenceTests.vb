@@ -84,21 +84,29 @@ Public Class UpdateAboutLicenceTests
     End Sub
 
     <Fact>
-    Public Sub UpdateCheckReportsNoneWhenTheVersionsMatch()
-        ' The check from the about window: Form13 with FormUPDloadType 1 asks the server itself.
-        TestApp.Start()
+    Public Sub UpdateCheckReportsNoneWhenTheVersionsMatchEachTimeItIsAsked()
+        ' The main window's "U" button: Form13 with FormUPDloadType 1 asks the server itself, each time.
+        Dim main As Form1 = TestApp.Start()
         File.WriteAllText(AppPath() & "Data\upd-same.txt", "same")
         Dim p As Process = Serve(Version, "Data\upd-same.txt|Text|" & GetSha(AppPath() & "Data\upd-same.txt"))
-        FormUPDloadType = 1
-        Dim f As Form13 = Program.Forms.Form13
-        f.Show()
-        WaitFor(Function() f.Label5.Text.EndsWith(Version))
+        For n As Integer = 1 To 2
+            Dim seen As String = Nothing, sw As Stopwatch = Stopwatch.StartNew()
+            Using t As New Timer With {.Interval = 50}
+                AddHandler t.Tick, Sub()
+                                       Dim f As Form13 = Application.OpenForms.OfType(Of Form13).FirstOrDefault(Function(x) x.Visible)
+                                       If f Is Nothing OrElse Not (f.Label5.Text.EndsWith(Version) Or sw.ElapsedMilliseconds > 20000) Then Exit Sub
+                                       t.Stop()
+                                       seen = f.Label1.Text & "|" & f.ListView1.Items.Count
+                                       f.Close()
+                                   End Sub
+                t.Start()
+                main.Button8.PerformClick()
+            End Using
+            Assert.Equal(LanguageBD(359) & "|0", seen)
+        Next
         p.Kill()
         File.Delete(AppPath() & "Data\upd-same.txt")
         Assert.Equal(0, NeedUPD)
-        Assert.Equal(0, f.ListView1.Items.Count)
-        Assert.True(f.Label1.Text = LanguageBD(359))
-        f.Close()
     End Sub
 
     <Fact>
@@ -157,15 +165,19 @@ Public Class UpdateAboutLicenceTests
     End Sub
 
     <Fact>
-    Public Sub ActivationPostsItsRequestAndTheLicenceServerRefusesIt()
-        ' Form17 as the settings' "Activation Center" opens it; its request goes to the licence server stand-in.
+    Public Sub ActivationPostsEachRequestAndTheLicenceServerRefusesIt()
+        ' Form17 as the settings' "Activation Center" opens it; each request goes to the licence server stand-in.
         TestApp.Start()
         Dim p As Process = Serve(Version, "")
         Dim f As Form17 = Program.Forms.Form17
         f.Show()
         Assert.Matches("^([0-9A-F]{2})+$", f.TextBox3.Text)
-        f.Button1.PerformClick()
-        Assert.StartsWith("POST http://alnotor.example/WebForm8.aspx 200", p.StandardOutput.ReadLine())
+        For n As Integer = 1 To 3
+            f.Button1.PerformClick()
+            Dim l = p.StandardOutput.ReadLineAsync()
+            Assert.True(l.Wait(10000), "request " & n & " not received")
+            Assert.StartsWith("POST http://alnotor.example/WebForm8.aspx 200", l.Result)
+        Next
         p.Kill()
         Assert.Contains("refused", f.RichTextBox1.Text)
         Assert.True(Program.Forms.Form1.LinkLabel2.Visible And DeleteItemsErr)
