@@ -277,8 +277,10 @@ Public Class Form13
                     StartDownload(Replace("http://www.alnotor.net/download/UPDJ/" & FileListToDownload(i), "\", "/") & ".update", Replace(AppPath(True) & "\" & FileListToDownload(i), "\\", "\") & ".Update")
                     curDownFile = "ok"
                     If ErrDownload = 0 Then
-                        My.Computer.FileSystem.RenameFile(AppPath(True) & Process.GetCurrentProcess.ProcessName & ".exe", Process.GetCurrentProcess.ProcessName & ".exe.old")
-                        My.Computer.FileSystem.RenameFile(Replace(AppPath(True) & "\" & FileListToDownload(i), "\\", "\") & ".Update", Process.GetCurrentProcess.ProcessName & ".exe")
+                        ' Read once: under Mono the name changes while the program's file is renamed.
+                        Dim AppName As String = Process.GetCurrentProcess.ProcessName
+                        My.Computer.FileSystem.RenameFile(AppPath(True) & AppName & ".exe", AppName & ".exe.old")
+                        My.Computer.FileSystem.RenameFile(Replace(AppPath(True) & "\" & FileListToDownload(i), "\\", "\") & ".Update", AppName & ".exe")
 
                     End If
                 Else
