@@ -168,7 +168,7 @@ EXPORT int open(const char *path, int flags, ...)
 {
     va_list ap;
     mode_t mode = 0;
-    if (flags & (O_CREAT | O_TMPFILE)) {
+    if ((flags & O_CREAT) || (flags & O_TMPFILE) == O_TMPFILE) {
         va_start(ap, flags);
         mode = va_arg(ap, mode_t);
         va_end(ap);
