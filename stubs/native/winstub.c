@@ -300,6 +300,8 @@ static void fold_case(char *path, size_t skip)
     struct dirent *e;
     DIR *d;
     int found;
+    if (lstat(path, &st) == 0)
+        return;
     while (*p == '/') {
         end = strchrnul(++p, '/');
         keep = *end;
