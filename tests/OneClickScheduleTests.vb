@@ -17,6 +17,8 @@ Public Class OneClickScheduleTests
     Private ReadOnly ConfSaved As Byte() = If(File.Exists(AppPath() & ConfPatch), File.ReadAllBytes(AppPath() & ConfPatch), Nothing)
 
     Public Sub New()
+        ' The main window has started once, as before every test: the program's Data and Backup folders exist.
+        TestApp.Start()
         Environment.SetEnvironmentVariable("ALNOTOR_FOLDERS", Root)
         Environment.SetEnvironmentVariable("TEMP", Root & "/usertemp")
         ' Drive C: is the scratch folder's "c", with junk and one program that exists.
