@@ -220,10 +220,10 @@ ex:
                     For i = 1 To DirCount
                         If IsEmptyFolder(curpath & Dirs(i) & vbBackslash) Then
                             If FindAnyText Then
-                                If Len(curpath) >= Len(AnyText) Then
-                                    If InStr(LCase(curpath), AnyText) <> 0 Then
+                                If Len(curpath & Dirs(i)) >= Len(AnyText) Then
+                                    If InStr(LCase(curpath & Dirs(i)), AnyText) <> 0 Then
                                     Else
-                                        GoTo ex1
+                                        Continue For
                                     End If
                                 End If
                             End If
@@ -414,6 +414,7 @@ ex1:
                                         End If
                                     End If
                                 End If
+                                Exit For
                             End If
                         End If
                     Next
