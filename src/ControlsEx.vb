@@ -38,9 +38,9 @@ Public Class TreeViewEx
 
                     odbound = e.Bounds
                     ' sig is the running x offset for glyph, image and text. Example: level 2,
-                    ' Indent 19 and 16 px images give 2*19+16 = 54. With no ImageList this line
-                    ' throws and the Catch ends drawing of the node.
-                    sig += e.Node.Level * e.Node.TreeView.Indent + e.Node.TreeView.ImageList.ImageSize.Width
+                    ' Indent 19 and 16 px images give 2*19+16 = 54. With no ImageList the image
+                    ' width counts as 0.
+                    sig += e.Node.Level * e.Node.TreeView.Indent + If(e.Node.TreeView.ImageList Is Nothing, 0, e.Node.TreeView.ImageList.ImageSize.Width)
 
                     tSize = Size.Empty
                     tSize = TextRenderer.MeasureText(e.Graphics, e.Node.Text, e.Node.NodeFont, bound.Size, TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix Or TextFormatFlags.PreserveGraphicsTranslateTransform)
@@ -113,7 +113,7 @@ Public Class TreeViewEx
                             e.Graphics.FillRectangle(DirectCast(brush, Brush), tckRec)
                         End Using
 
-                        Dim nmPen As Pen = New Pen(Color.SteelBlue, 1)
+                        Using nmPen As Pen = New Pen(Color.SteelBlue, 1)
                         If Not e.Node.Checked Then
                             e.Graphics.DrawRectangle(nmPen, tckBox)
                         Else
@@ -138,19 +138,20 @@ Public Class TreeViewEx
                             End Using
                             e.Graphics.SmoothingMode = SmoothingMode.Default
                         End If
+                        End Using
                     Else
                         sig += 10
                     End If
 
                     odbound = e.Bounds
                     odbound.X += sig - 7
-                    ' Example: node height 20 and 16 px images give Y -= 10 - 8 - 2, so no shift.
-                    odbound.Y -= (odbound.Height \ 2) - (e.Node.TreeView.ImageList.ImageSize.Height \ 2) - 2
+                    ' Example: node height 20 and 16 px images give Y += 10 - 8 - 2, so no shift.
+                    odbound.Y += (odbound.Height \ 2) - (If(e.Node.TreeView.ImageList Is Nothing, 0, e.Node.TreeView.ImageList.ImageSize.Height) \ 2) - 2
 
                     ' Added after the image position is taken, so the image sits at sig - 7 and
                     ' the text at sig + 21.
                     sig += 20
-                    If (e.Node.ImageIndex > -1) Then
+                    If (e.Node.ImageIndex > -1) AndAlso e.Node.TreeView.ImageList IsNot Nothing Then
                         e.Node.TreeView.ImageList.Draw(e.Graphics, New Point(odbound.X, odbound.Y), e.Node.ImageIndex)
                     End If
 
@@ -254,7 +255,7 @@ Public Class CheckBoxEx
 
                     ' When disabled, the box and the text use UI.DisabledTextColor while the tick
                     ' stays AliceBlue.
-                    Dim nmPen As Pen = New Pen(If(Me.Enabled, Color.SteelBlue, UI.DisabledTextColor), 1)
+                    Using nmPen As Pen = New Pen(If(Me.Enabled, Color.SteelBlue, UI.DisabledTextColor), 1)
                     If Not Me.Checked Then
                         e.Graphics.DrawRectangle(nmPen, tckBox)
                     Else
@@ -277,6 +278,7 @@ Public Class CheckBoxEx
                         End Using
                         e.Graphics.SmoothingMode = SmoothingMode.Default
                     End If
+                    End Using
 
                     Dim txtBound = Me.ClientRectangle
                     Dim tSize = Size.Empty
@@ -330,11 +332,13 @@ Public Class RadioButtonEx
 					
 					e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
 					If Not Me.Checked Then
-						Dim cpen As Pen = New Pen(If(Me.Enabled, Color.SteelBlue, UI.DisabledTextColor), 1)
-						e.Graphics.DrawEllipse(cpen, tckBox)
+						Using cpen As Pen = New Pen(If(Me.Enabled, Color.SteelBlue, UI.DisabledTextColor), 1)
+							e.Graphics.DrawEllipse(cpen, tckBox)
+						End Using
 					Else
-						Dim cpen As Pen = New Pen(If(Me.Enabled, Color.SteelBlue, UI.DisabledTextColor), 1)
-						e.Graphics.DrawEllipse(cpen, tckBox)
+						Using cpen As Pen = New Pen(If(Me.Enabled, Color.SteelBlue, UI.DisabledTextColor), 1)
+							e.Graphics.DrawEllipse(cpen, tckBox)
+						End Using
 						
 						bound = tckBox
 						' The inner dot is 8 px smaller and centred; a 13×13 glyph gives a 5×5 dot
