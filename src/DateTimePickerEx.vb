@@ -191,7 +191,7 @@ Public Class DateTimePickerEx
                     Dim context As BufferedGraphicsContext = BufferedGraphicsManager.Current
                     ' Draws into an off-screen buffer and renders it once, so the button does not
                     ' flicker while it is repainted.
-                    Using bg As BufferedGraphics = context.Allocate(g, rect)
+                    Using bg As BufferedGraphics = context.Allocate(g, rect), buttonBrush As New SolidBrush(button), hoverBrush As New SolidBrush(ControlPaint.Dark(button)), arrowBrush As New SolidBrush(ArrowColor)
                         Dim graphics As Graphics = bg.Graphics
                         Dim top As New System.Drawing.Rectangle(0, 0, rect.Width, CInt(rect.Height / 2))
                         ' The bottom half is one pixel taller than half the height, so an odd
@@ -201,17 +201,17 @@ Public Class DateTimePickerEx
                         ' Cursor.Position is in screen coordinates and must be converted to
                         ' up-down client coordinates before the hit test.
                         If top.Contains(PointToClient(System.Windows.Forms.Cursor.Position)) Then
-                            graphics.FillRectangle(Brushes.DarkGray, top)
+                            graphics.FillRectangle(hoverBrush, top)
                         Else
-                            graphics.FillRectangle(Brushes.Gray, top)
+                            graphics.FillRectangle(buttonBrush, top)
                         End If
                         If bottom.Contains(PointToClient(System.Windows.Forms.Cursor.Position)) Then
-                            graphics.FillRectangle(Brushes.DarkGray, bottom)
+                            graphics.FillRectangle(hoverBrush, bottom)
                         Else
-                            graphics.FillRectangle(Brushes.Gray, bottom)
+                            graphics.FillRectangle(buttonBrush, bottom)
                         End If
-                        graphics.FillPolygon(Brushes.Black, Me.GetUpArrow(top))
-                        graphics.FillPolygon(Brushes.Black, Me.GetDownArrow(bottom))
+                        graphics.FillPolygon(arrowBrush, Me.GetUpArrow(top))
+                        graphics.FillPolygon(arrowBrush, Me.GetDownArrow(bottom))
                         bg.Render(g)
                     End Using
                 End Using
@@ -228,7 +228,7 @@ Public Class DateTimePickerEx
     Private updownRenderers As UpDownRenderer
     Private seltext As Point
     Private brdColor As Color = Color.DeepSkyBlue
-    <DefaultValue(GetType(Color), "RoyalBlue")> _
+    <DefaultValue(GetType(Color), "DeepSkyBlue")> _
     Public Property BorderColor As Color
         Set(ByVal value As Color)
             If (Me.BorderColor <> value) Then
@@ -324,18 +324,20 @@ Public Class DateTimePickerEx
                     If ShowUpDown Then
                         ' The renderer is attached once, and only after the native up-down window
                         ' exists.
-                        If updownRenderers Is Nothing AndAlso i.hwndUD <> IntPtr.Zero Then
+                        If (updownRenderers Is Nothing OrElse updownRenderers.Handle <> i.hwndUD) AndAlso i.hwndUD <> IntPtr.Zero Then
                             updownRenderers = New UpDownRenderer(i.hwndUD)
                         End If
 
-                        updownRenderers.ButtonColor = BorderColor
-                        updownRenderers.ArrowColor = Color.Black
+                        If updownRenderers IsNot Nothing Then
+                            updownRenderers.ButtonColor = BorderColor
+                            updownRenderers.ArrowColor = Color.Black
+                        End If
 
                         Using sb As New Drawing.SolidBrush(CalendarMonthBackground)
                             pg.FillRectangle(sb, Me.ClientRectangle)
                         End Using
 
-                        ' Me.Text must have at least five characters, or Substring throws. The
+                        ' Me.Text must have at least three characters, or Substring throws. The
                         ' first segment is the width of the first three characters minus half the
                         ' width of the third, so the boundary falls mid-separator. For example, 30
                         ' px minus half of 8 px gives 26 px.
@@ -353,7 +355,7 @@ Public Class DateTimePickerEx
                             Else
                                 tt = Me.ClientRectangle
                                 tt.X += tsize.Width
-                                tsize = TextRenderer.MeasureText(pg, Me.Text.Substring(3, 2), Me.Font, Me.ClientRectangle.Size, TextFormatFlags.Default)
+                                tsize = TextRenderer.MeasureText(pg, Me.Text.Substring(3, Math.Min(2, Me.Text.Length - 3)), Me.Font, Me.ClientRectangle.Size, TextFormatFlags.Default)
                                 ' Second segment: the width of characters 3 and 4, minus half the
                                 ' separator, plus 2 pixels.
                                 tt.Width = CInt(tsize.Width - (TextRenderer.MeasureText(pg, Me.Text.Substring(2, 1), Me.Font, Me.ClientRectangle.Size, TextFormatFlags.Default).Width / 2) + 2)
