@@ -167,27 +167,28 @@ Public Class Form12
                 writeINI(AppPath(False) & "Backup\RollBack\Backup.inf", "Inf", "User", GetUName(False), False)
                 For i = 0 To ListView2.Items.Count - 1
                     If InitFileEX(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".old") = True Then
+                        Dim packed As Boolean = False
                         ' The Type "0" (MACHINE) or "1" (USER) written here follows the same rule
                         ' as anallizing, so a RollBack set restores like any hive backup.
                         Select Case LCase(ListView2.Items(i).Tag)
                             Case LCase("MACHINE")
-                                GZIP.CompressFile(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".old", AppPath(False) & "Backup\RollBack\" & ListView2.Items(i).Text & ".jbackup")
+                                packed = GZIP.CompressFile(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".old", AppPath(False) & "Backup\RollBack\" & ListView2.Items(i).Text & ".jbackup")
                                 writeINI(AppPath(False) & "Backup\RollBack\Backup.inf", d.ToString, "Hive", Trim(ListView2.Items(i).Text), False)
                                 writeINI(AppPath(False) & "Backup\RollBack\Backup.inf", d.ToString, "Type", "0", False)
                                 writeINI(AppPath(False) & "Backup\RollBack\Backup.inf", d.ToString, "Path", ListView2.Items(i).SubItems(0).Tag, False)
                             Case LCase("USER")
-                                GZIP.CompressFile(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".old", AppPath(False) & "Backup\RollBack\" & ListView2.Items(i).Text & ".jbackup")
+                                packed = GZIP.CompressFile(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".old", AppPath(False) & "Backup\RollBack\" & ListView2.Items(i).Text & ".jbackup")
                                 writeINI(AppPath(False) & "Backup\RollBack\Backup.inf", d.ToString, "Hive", Trim(ListView2.Items(i).Text), False)
                                 writeINI(AppPath(False) & "Backup\RollBack\Backup.inf", d.ToString, "Type", "1", False)
                                 writeINI(AppPath(False) & "Backup\RollBack\Backup.inf", d.ToString, "Path", ListView2.Items(i).SubItems(0).Tag, False)
                         End Select
                         ' Once packed, the .old file and the staged .Backup with its two logs are
                         ' removed from the hive folder.
-                        File.Delete(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".old")
+                        If packed Then File.Delete(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".old")
                         File.Delete(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".Backup")
                         File.Delete(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".Backup.log1")
                         File.Delete(GetOnlyPathFolder(ListView2.Items(i).SubItems(0).Tag) & "\" & ListView2.Items(i).Text & ".Backup.log2")
-                        d = d + 1
+                        If packed Then d = d + 1
                     End If
                 Next
                 ' The timestamp is year-first and zero-padded, so its text order matches time
@@ -228,6 +229,7 @@ Public Class Form12
     End Sub
     Public Sub GetRegHives()
         ListView2.Items.Clear()
+        AllCurSize = 0
         GetHives = Nothing
         GetHives = New VReg
         GetHives.RootKey = VReg.ROOT_KEYS.HKEY_LOCAL_MACHINE
@@ -498,9 +500,8 @@ Public Class Form12
 
                     If NeedCompress = 1 Then
                         ' When compressing, only the .jbackup copy is kept. The raw .backup is
-                        ' deleted once it is found.
-                        GZIP.CompressFile(FullBackUpPath & "\" & MassHives(i) & ".backup", FullBackUpPath & "\" & MassHives(i) & ".jbackup")
-                        If InitFileEX(FullBackUpPath & "\" & MassHives(i) & ".backup") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\" & MassHives(i) & ".backup")
+                        ' deleted once it is found and the compression succeeded.
+                        If GZIP.CompressFile(FullBackUpPath & "\" & MassHives(i) & ".backup", FullBackUpPath & "\" & MassHives(i) & ".jbackup") AndAlso InitFileEX(FullBackUpPath & "\" & MassHives(i) & ".backup") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\" & MassHives(i) & ".backup")
                     End If
                     ' c counts only saved hives, so sections are numbered 0 to Count-1 with no
                     ' gaps. LinkLabel1 reads them in exactly that range.
@@ -519,8 +520,7 @@ Public Class Form12
 
                     SaveKey(MassHives(i), FullBackUpPath & "\" & MassHives(i) & ".backup", HKEY_USERS)
                     If NeedCompress = 1 Then
-                        GZIP.CompressFile(FullBackUpPath & "\" & Trim(MassHives(i)) & ".backup", FullBackUpPath & "\" & MassHives(i) & ".jbackup")
-                        If InitFileEX(FullBackUpPath & "\" & MassHives(i) & ".backup") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\" & MassHives(i) & ".backup")
+                        If GZIP.CompressFile(FullBackUpPath & "\" & Trim(MassHives(i)) & ".backup", FullBackUpPath & "\" & MassHives(i) & ".jbackup") AndAlso InitFileEX(FullBackUpPath & "\" & MassHives(i) & ".backup") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\" & MassHives(i) & ".backup")
                     End If
                     writeINI(FullBackUpPath & "\Backup.inf", c.ToString, "Hive", MassHives(i), False)
                     writeINI(FullBackUpPath & "\Backup.inf", c.ToString, "Type", "1", False)
@@ -548,7 +548,7 @@ Public Class Form12
         LabelsName = Label4
         AddText(LanguageBD(348))
         ' SaveHKLM excludes the separate SOFTWARE, Classes and SYSTEM exports. Button10 Case 2
-        ' zeroes those flags only when CheckBox2 is unchecked.
+        ' zeroes those flags when CheckBox2 is checked.
         If SaveHKLM = 1 Then
             templbl2 = LanguageBD(333)
             ListViewName = ListView2
@@ -559,8 +559,7 @@ Public Class Form12
             KillRE()
 
             If NeedCompress = 1 Then
-                GZIP.CompressFile(FullBackUpPath & "\HKLM.reg", FullBackUpPath & "\HKLM.jbackup")
-                If InitFileEX(FullBackUpPath & "\HKLM.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\HKLM.reg")
+                If GZIP.CompressFile(FullBackUpPath & "\HKLM.reg", FullBackUpPath & "\HKLM.jbackup") AndAlso InitFileEX(FullBackUpPath & "\HKLM.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\HKLM.reg")
             End If
             ' The inf stores the short name (HKLM, Software, Classes, SYSTEM, HKUS, HKCU).
             ' NormalizeKey turns it back into a full key, and RestoreRegs uses it as the file
@@ -580,8 +579,7 @@ Public Class Form12
             ReditSave.ExportRegistryNT(FullBackUpPath & "\Software.reg", "HKEY_LOCAL_MACHINE\SOFTWARE")
             KillRE()
             If NeedCompress = 1 Then
-                GZIP.CompressFile(FullBackUpPath & "\Software.reg", FullBackUpPath & "\Software.jbackup")
-                If InitFileEX(FullBackUpPath & "\Software.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\Software.reg")
+                If GZIP.CompressFile(FullBackUpPath & "\Software.reg", FullBackUpPath & "\Software.jbackup") AndAlso InitFileEX(FullBackUpPath & "\Software.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\Software.reg")
             End If
             writeINI(FullBackUpPath & "\Backup.inf", c.ToString, "Reg", "Software", False)
             c = c + 1
@@ -597,8 +595,7 @@ Public Class Form12
             ReditSave.ExportRegistryNT(FullBackUpPath & "\Classes.reg", "HKEY_LOCAL_MACHINE\SOFTWARE\Classes")
             KillRE()
             If NeedCompress = 1 Then
-                GZIP.CompressFile(FullBackUpPath & "\Classes.reg", FullBackUpPath & "\Classes.jbackup")
-                If InitFileEX(FullBackUpPath & "\Classes.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\Classes.reg")
+                If GZIP.CompressFile(FullBackUpPath & "\Classes.reg", FullBackUpPath & "\Classes.jbackup") AndAlso InitFileEX(FullBackUpPath & "\Classes.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\Classes.reg")
             End If
             writeINI(FullBackUpPath & "\Backup.inf", c.ToString, "Reg", "Classes", False)
             c = c + 1
@@ -614,8 +611,7 @@ Public Class Form12
             ReditSave.ExportRegistryNT(FullBackUpPath & "\SYSTEM.reg", "HKEY_LOCAL_MACHINE\SYSTEM")
             KillRE()
             If NeedCompress = 1 Then
-                GZIP.CompressFile(FullBackUpPath & "\SYSTEM.reg", FullBackUpPath & "\SYSTEM.jbackup")
-                If InitFileEX(FullBackUpPath & "\SYSTEM.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\SYSTEM.reg")
+                If GZIP.CompressFile(FullBackUpPath & "\SYSTEM.reg", FullBackUpPath & "\SYSTEM.jbackup") AndAlso InitFileEX(FullBackUpPath & "\SYSTEM.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\SYSTEM.reg")
             End If
             writeINI(FullBackUpPath & "\Backup.inf", c.ToString, "Reg", "SYSTEM", False)
             c = c + 1
@@ -631,8 +627,7 @@ Public Class Form12
             ReditSave.ExportRegistryNT(FullBackUpPath & "\HKUS.reg", "HKEY_USERS")
             KillRE()
             If NeedCompress = 1 Then
-                GZIP.CompressFile(FullBackUpPath & "\HKUS.reg", FullBackUpPath & "\HKUS.jbackup")
-                If InitFileEX(FullBackUpPath & "\HKUS.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\HKUS.reg")
+                If GZIP.CompressFile(FullBackUpPath & "\HKUS.reg", FullBackUpPath & "\HKUS.jbackup") AndAlso InitFileEX(FullBackUpPath & "\HKUS.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\HKUS.reg")
             End If
             writeINI(FullBackUpPath & "\Backup.inf", c.ToString, "Reg", "HKUS", False)
             c = c + 1
@@ -648,8 +643,7 @@ Public Class Form12
             ReditSave.ExportRegistryNT(FullBackUpPath & "\HKCU.reg", "HKEY_CURRENT_USER")
             KillRE()
             If NeedCompress = 1 Then
-                GZIP.CompressFile(FullBackUpPath & "\HKCU.reg", FullBackUpPath & "\HKCU.jbackup")
-                If InitFileEX(FullBackUpPath & "\HKCU.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\HKCU.reg")
+                If GZIP.CompressFile(FullBackUpPath & "\HKCU.reg", FullBackUpPath & "\HKCU.jbackup") AndAlso InitFileEX(FullBackUpPath & "\HKCU.reg") = True Then My.Computer.FileSystem.DeleteFile(FullBackUpPath & "\HKCU.reg")
             End If
             writeINI(FullBackUpPath & "\Backup.inf", c.ToString, "Reg", "HKCU", False)
             c = c + 1
@@ -857,15 +851,15 @@ Public Class Form12
                 If ListView2.CheckedIndices.Count <= 0 Then
                 Else
                     If Trim(CurSelBacupPath) = "" Then Exit Sub
-                    Dim CheckFreeSpace As Integer = 0
+                    Dim CheckFreeSpace As Long = 0
                     For i = 0 To ListView2.Items.Count - 1
                         If InitFileEX(CurSelBacupPath & "\" & ListView2.Items(i).Tag & ".jBackup") = True Then
                             ' Compressed .reg backups are counted at twelve times their file size
                             ' as an estimate of their unpacked size. Example: a 10 MiB .jBackup
                             ' counts as 120 MiB.
-                            CheckFreeSpace += GetRegSize2(CurSelBacupPath & "\" & ListView2.Items(i).Tag & ".jBackup") * 12
+                            CheckFreeSpace += CLng(GetRegSize2(CurSelBacupPath & "\" & ListView2.Items(i).Tag & ".jBackup")) * 12
                         ElseIf InitFileEX(CurSelBacupPath & "\" & ListView2.Items(i).Tag & ".reg") = True Then
-                            CheckFreeSpace += GetRegSize2(CurSelBacupPath & "\" & ListView2.Items(i).Tag & ".reg")
+                            CheckFreeSpace += CLng(GetRegSize2(CurSelBacupPath & "\" & ListView2.Items(i).Tag & ".reg"))
                         End If
                     Next
                     ' Adds 5 MiB (5 * 1024 * 1024) of headroom. In the example, 125 MiB must be
@@ -907,7 +901,7 @@ Public Class Form12
                     ControlBox = False
                     ' When space is short the new folder stays empty and has no Backup.inf, so
                     ' GetAllBackups will not list it.
-                    If GetFreeDiskSize(Mid(Sysdrives, 1, 2)) < (AllCurSize * 2) Then
+                    If GetFreeDiskSize(Mid(Sysdrives, 1, 2)) < (CLng(AllCurSize) * 2) Then
                         CurOperationForBTN = -1
                         ControlBox = True
                         Exit Sub
@@ -958,7 +952,7 @@ Public Class Form12
                     Next
                     ControlBox = False
 
-                    If GetFreeDiskSize(Mid(Sysdrives, 1, 2)) < (AllCurSize * 3) Then
+                    If GetFreeDiskSize(Mid(Sysdrives, 1, 2)) < (CLng(AllCurSize) * 3) Then
                         ControlBox = True
                         CurOperationForBTN = -1
                         Exit Sub
@@ -970,6 +964,9 @@ Public Class Form12
                     ListView2.Items.Clear()
                     If CheckBox2.Checked = True Then
                         SaveHKLM = 1
+                        SaveSoftware = 0
+                        SaveClasses = 0
+                        SaveSystem = 0
                         ListView2.Items.Add("HKEY_LOCAL_MACHINE", 17)
                         ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(1).Text = ""
                         ' Name must equal the curTagName used by anallizing2, because AddItem and
