@@ -190,6 +190,7 @@ Partial Public Class Form14
                     bmi = New Bitmap(sz.Width, sz.Height)
                     g = Graphics.FromImage(bmi)
                     g.DrawImage(My.Resources.ResourceManager.GetObject("dc20_" & b1.ToString), pt)
+                    g.Dispose()
                     ImgListDC.Images.Add(bmi)
 
                     bmi = New Bitmap(sz.Width, sz.Height)
@@ -287,6 +288,7 @@ Partial Public Class Form14
                                         tDef(2) = ""
                                     End If
                                     AppName = LCase(.App_id)
+                                    PR = ""
                                     ' The caption is LanguageAPP at that index only when the index
                                     ' is below its length and the entry is not blank. Otherwise it
                                     ' falls back to App_name. A Nothing entry is first set to ""
@@ -321,6 +323,8 @@ Partial Public Class Form14
                                         bmi = New Bitmap(sz.Width, sz.Height)
                                         g = Graphics.FromImage(bmi)
                                         g.DrawImage(im, pt)
+                                        g.Dispose()
+                                        im.Dispose()
                                         ImgListDC.Images.Add(bmi)
                                         LN = ImgListDC.Images.Count - 1
                                         ' LNr keeps the app's own icon index so its data children
@@ -333,6 +337,7 @@ Partial Public Class Form14
                                             bmi = New Bitmap(sz.Width, sz.Height)
                                             g = Graphics.FromImage(bmi)
                                             g.DrawImage(im, pt)
+                                            im.Dispose()
                                             ImgListDCB.Images.Add(UI.RecolorImg(bmi, Color.White, Color.FromArgb(255, 235, 235, 235)))
                                         Else
                                             ImgListDCB.Images.Add(UI.RecolorImg(bmi, Color.White, Color.FromArgb(255, 235, 235, 235)))
@@ -394,6 +399,8 @@ Partial Public Class Form14
                                             bmi = New Bitmap(sz.Width, sz.Height)
                                             g = Graphics.FromImage(bmi)
                                             g.DrawImage(im, pt)
+                                            g.Dispose()
+                                            im.Dispose()
                                             ImgListDC.Images.Add(bmi)
                                             LN = ImgListDC.Images.Count - 1
                                             If tDef(2).Trim.Length > 30 Then
@@ -401,6 +408,7 @@ Partial Public Class Form14
                                                 bmi = New Bitmap(sz.Width, sz.Height)
                                                 g = Graphics.FromImage(bmi)
                                                 g.DrawImage(im, pt)
+                                                im.Dispose()
                                                 ImgListDCB.Images.Add(UI.RecolorImg(bmi, Color.White, Color.FromArgb(255, 235, 235, 235)))
                                             Else
                                                 ImgListDCB.Images.Add(UI.RecolorImg(bmi, Color.White, Color.FromArgb(255, 235, 235, 235)))
@@ -468,6 +476,8 @@ Partial Public Class Form14
                                         bmi = New Bitmap(sz.Width, sz.Height)
                                         g = Graphics.FromImage(bmi)
                                         g.DrawImage(im, pt)
+                                        g.Dispose()
+                                        im.Dispose()
                                         ImgListDC.Images.Add(bmi)
                                         LN = ImgListDC.Images.Count - 1
                                         If tDef(2).Trim.Length > 30 Then
@@ -475,6 +485,7 @@ Partial Public Class Form14
                                             bmi = New Bitmap(sz.Width, sz.Height)
                                             g = Graphics.FromImage(bmi)
                                             g.DrawImage(im, pt)
+                                            im.Dispose()
                                             ImgListDCB.Images.Add(UI.RecolorImg(bmi, Color.White, Color.FromArgb(255, 235, 235, 235)))
                                         Else
                                             ImgListDCB.Images.Add(UI.RecolorImg(bmi, Color.White, Color.FromArgb(255, 235, 235, 235)))
