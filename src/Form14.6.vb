@@ -509,13 +509,15 @@ Partial Public Class Form14
                             SetWindowTheme(ListView1.Handle, "", Nothing)
                             Style = Me.ListLVDefStyle14(0)
                         Case True
-                            ' With State True and an empty list, Style stays 0, and the message
-                            ' below then clears all extended styles, because a mask of 0 applies
-                            ' to every style bit.
+                            ' With State True and an empty list, Style falls back to the default
+                            ' style, because the message below replaces all extended styles, a
+                            ' mask of 0 applying to every style bit.
                             If ListView1.Items.Count > 0 Then
                                 SetWindowTheme(ListView1.Handle, ThemeName, Nothing)
                                 Style = Me.ListLVDefStyle14(0) Or &H20 Or &H10000
                                 SendMessage(ListView1.Handle, &H127, MakeLong(1, 1), 0)
+                            Else
+                                Style = Me.ListLVDefStyle14(0)
                             End If
                     End Select
                     ' A wParam of 0 means the whole extended style is replaced by Style.
@@ -530,6 +532,8 @@ Partial Public Class Form14
                                 SetWindowTheme(ListView8.Handle, ThemeName, Nothing)
                                 Style = Me.ListLVDefStyle14(8) Or &H10000
                                 SendMessage(ListView8.Handle, &H127, MakeLong(1, 1), 0)
+                            Else
+                                Style = Me.ListLVDefStyle14(8)
                             End If
                     End Select
                     SendMessage(ListView8.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, 0, Style)
