@@ -438,7 +438,7 @@ Partial Public Class Form14
                 Me.Button3.Visible = False
                 Me.PictureBox6.BackgroundImage = My.Resources.w20b
             Case Is = 5
-                Me.Button3.Visible = True
+                Me.Button3.Visible = IsWindows10OrNewer(22000)
                 Me.PictureBox6.BackgroundImage = Nothing
             Case Else
                 Me.Button3.Visible = False
@@ -451,7 +451,7 @@ Partial Public Class Form14
                 Me.PictureBox7.BackgroundImage = My.Resources.w20b
                 Me.Button2.Visible = False
             Case Is = 4
-                Me.Button2.Visible = True
+                Me.Button2.Visible = IsWindows10OrNewer(22000)
                 Me.PictureBox7.BackgroundImage = Nothing
             Case Else
                 Me.Button2.Visible = False
