@@ -77,12 +77,14 @@ Partial Public Class Form14
         End If
     End Sub
     Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
+        If LoadCopleteV = 0 Then Exit Sub
         If RadioButton2.Checked Then
             SettingAPP(64) = "0"
             writeINI(AppPath(False) + ConfPatch, "Schedule", "ShowWindow", "0", False)
         End If
     End Sub
     Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged
+        If LoadCopleteV = 0 Then Exit Sub
         If RadioButton3.Checked Then
             SettingAPP(64) = "2"
             writeINI(AppPath(False) + ConfPatch, "Schedule", "ShowWindow", "2", False)
