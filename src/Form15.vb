@@ -81,10 +81,6 @@ Public Class Form15
         If Me.ComboBox1.ForeColor = Color.Gray Then Exit Function '' След.
 
         '' Дабавляем
-        If Me.ComboBox1.Items.Count > 10 Then
-            Me.ComboBox1.Items.RemoveAt(Me.ComboBox1.Items.Count - 2)
-        End If
-
         Me.ComboBox1.Items.Insert(0, Me.ComboBox1.Text)  '' а затем вставляем
 
         Dim i As Integer '' Проверяем на дубликаты
@@ -97,6 +93,9 @@ Public Class Form15
                     Me.ComboBox1.Items.RemoveAt(i)  '' Убиваем дубликат
                 End If
             Next
+        End If
+        If Me.ComboBox1.Items.Count > 10 Then
+            Me.ComboBox1.Items.RemoveAt(Me.ComboBox1.Items.Count - 1)
         End If
 
         ' With ItsClear the typed text is left as it is, rather than being replaced with the saved
@@ -142,10 +141,6 @@ Public Class Form15
         If Me.ComboBox2.ForeColor = Color.Gray Then Exit Function '' След. ЭлементНе выполнялся?!
 
         '' Дабавляем
-        If Me.ComboBox2.Items.Count > 10 Then
-            Me.ComboBox2.Items.RemoveAt(Me.ComboBox2.Items.Count - 2)
-        End If
-
         Me.ComboBox2.Items.Insert(0, Me.ComboBox2.Text)  '' а затем вставляем
 
         Dim i As Integer '' Проверяем на дубликаты
@@ -155,6 +150,9 @@ Public Class Form15
                     Me.ComboBox2.Items.RemoveAt(i)  '' Убиваем дубликат
                 End If
             Next
+        End If
+        If Me.ComboBox2.Items.Count > 10 Then
+            Me.ComboBox2.Items.RemoveAt(Me.ComboBox2.Items.Count - 1)
         End If
 
         If ItsClear = False Then
