@@ -77,7 +77,7 @@ Public Class Form5
         ListView1.Columns(2).Width = (ListView1.Width - ListView1.Columns(1).Width - ListView1.Columns(3).Width) \ 2 - 15
     End Sub
 
-    Private Sub ListView1_ColumnClick(sender As Object, e As ColumnClickEventArgs)
+    Private Sub ListView1_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles ListView1.ColumnClick
         Sorters.LVSorts(ListView1, ListView1.Columns(e.Column), e.Column, True, False)
     End Sub
 End Class
