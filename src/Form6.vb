@@ -614,9 +614,11 @@ Public Class Form6
                     ProgressBar1.Visible = False
                     ProgressBar2.Visible = False
                     Button3.Visible = True
+                    ListNotChangeIfLoad = 0
                     For i = 0 To Form1.ListView1.Items.Count - 1
                         Form1.ListView1.Items(i).Checked = True
                     Next
+                    ListNotChangeIfLoad = 1
                     If ProgressBar7.Visible = False Then LinkLabel31.Text = LanguageBD(202) + ": " + Form1.ListView1.CheckedItems.Count.ToString + " " + LanguageBD(196)
                     NowIsScanProcess = False
                     If Form1.AutoScanErrInitCheck.CheckedItems.Count > 0 Then Button3.Enabled = True
