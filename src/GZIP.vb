@@ -38,7 +38,12 @@ Module GZIP
             MS.Position = 0
 
             Dim byteDecompressed(iSize - 1) As Byte
-            GZ.Read(byteDecompressed, 0, iSize)
+            Dim iRead As Integer = 0
+            Do While iRead < iSize
+                Dim iCount As Integer = GZ.Read(byteDecompressed, iRead, iSize - iRead)
+                If iCount = 0 Then Exit Do
+                iRead += iCount
+            Loop
             GZ.Dispose()
             MS.Dispose()
 
@@ -57,9 +62,10 @@ Module GZIP
             Dim byteSource() As Byte = System.IO.File.ReadAllBytes(InputFile)
             Dim byteCompressed() As Byte = CompressByte(byteSource)
             System.IO.File.WriteAllBytes(OutFile, byteCompressed)
+            Return True
 
         Catch ex As Exception
-
+            Return False
         End Try
 
     End Function
@@ -70,9 +76,10 @@ Module GZIP
             Dim byteCompressed() As Byte = System.IO.File.ReadAllBytes(InputFile)
             Dim byteDecompressed() As Byte = DecompressByte(byteCompressed)
             System.IO.File.WriteAllBytes(OutFile, byteDecompressed)
+            Return True
 
         Catch ex As Exception
-
+            Return False
         End Try
 
     End Function
