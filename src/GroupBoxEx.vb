@@ -24,7 +24,10 @@ Public Class GroupBoxEx
     ' it does not cross the GroupBox's text.
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         ' find out how big the header is
-        Dim headerSize As Size = TextRenderer.MeasureText(e.Graphics, Text, New Font(Font.Name, 12, Font.Style), New Size(ClientRectangle.Width, ClientRectangle.Height), TextFormatFlags.EndEllipsis Or TextFormatFlags.LeftAndRightPadding)
+        Dim headerSize As Size
+        Using measureFont As New Font(Font.Name, 12, Font.Style)
+            headerSize = TextRenderer.MeasureText(e.Graphics, Text, measureFont, New Size(ClientRectangle.Width, ClientRectangle.Height), TextFormatFlags.EndEllipsis Or TextFormatFlags.LeftAndRightPadding)
+        End Using
 
         ' make a new border rectangle that is adjusted so the header will not overwrite it
         Dim borderRect As Rectangle = ClientRectangle
@@ -42,7 +45,11 @@ Public Class GroupBoxEx
         headerRect.Y = headerRect.Y - 4
 
         ' Filling the caption area with BackColor hides the part of the border behind the text.
-        e.Graphics.FillRectangle(New SolidBrush(BackColor), headerRect)
-        TextRenderer.DrawText(e.Graphics, Text, New Font(Font.Name, 12, Font.Style), headerRect, ForeColor, Color.Transparent, TextFormatFlags.EndEllipsis Or TextFormatFlags.LeftAndRightPadding)
+        Using backBrush As New SolidBrush(BackColor)
+            e.Graphics.FillRectangle(backBrush, headerRect)
+        End Using
+        Using headerFont As New Font(Font.Name, 12, Font.Style)
+            TextRenderer.DrawText(e.Graphics, Text, headerFont, headerRect, ForeColor, Color.Transparent, TextFormatFlags.EndEllipsis Or TextFormatFlags.LeftAndRightPadding)
+        End Using
     End Sub
 End Class
