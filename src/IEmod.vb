@@ -31,6 +31,8 @@ Module IEmod
     Public Const URLHISTORY_CACHE_ENTRY As Integer = &H200000
     Public Const URLCACHE_FIND_DEFAULT_FILTER As Integer = NORMAL_CACHE_ENTRY Or COOKIE_CACHE_ENTRY Or URLHISTORY_CACHE_ENTRY Or TRACK_OFFLINE_CACHE_ENTRY Or TRACK_ONLINE_CACHE_ENTRY Or STICKY_CACHE_ENTRY
     Public StopIEsEARCH As Integer = 0
+
+    Private Declare Function FindCloseUrlCache Lib "wininet.dll" (ByVal hEnumHandle As IntPtr) As Boolean
     Public StopDelFile As Integer = 0
 
     Public Function delurlcache(ByVal xurl As String) As Integer
@@ -86,7 +88,8 @@ Module IEmod
                     value = IE.FindNextUrlCacheEntry(Find, lpEntry, dwEntrySize)
                 End If
 
-            Loop
+            Loop While value
+            FindCloseUrlCache(Find)
         End If
 
         ' ReAllocHGlobal may move the block. lpEntry always holds the latest pointer, so this
@@ -186,6 +189,7 @@ Module IEmod
                     value = IE.FindNextUrlCacheEntry(Find, lpEntry, dwEntrySize)
                 End If
             Loop While value
+            FindCloseUrlCache(Find)
         End If
 
         Marshal.FreeHGlobal(lpEntry)
