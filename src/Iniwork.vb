@@ -70,6 +70,7 @@ Module Iniwork
         If Len(sTemp) > 1 Then
             If Mid(sTemp, Len(sTemp), 1) = vbNullChar Then sTemp = Left(sTemp, iLen - 1)
         End If
+        If Len(sTemp) = 0 Then Return New String() {}
         sGetINIAllKeyInSection = Split(sTemp, vbNullChar)
     End Function
     Private Function RemoveAttribute(ByVal attributes As FileAttributes, _
