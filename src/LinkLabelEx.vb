@@ -124,7 +124,7 @@ Public Class LinkLabelEx
                     pevent.Graphics.FillRectangle(br, Me.ClientRectangle)
                 End Using
                 ' The image is drawn again over the fill, with the same alignment as the label.
-                Me.DrawImage(pevent.Graphics, Me.Image, Me.ClientRectangle, Me.ImageAlign)
+                If Me.Image IsNot Nothing Then Me.DrawImage(pevent.Graphics, Me.Image, Me.ClientRectangle, Me.ImageAlign)
             End If
             If iShowUnderline Then
                 If iUnderlineLeft Then
@@ -149,7 +149,7 @@ Public Class LinkLabelEx
                     Using br As New SolidBrush(UI.LeftLinkMoveBgColor)
                         pevent.Graphics.FillRectangle(br, Me.ClientRectangle)
                     End Using
-                    Me.DrawImage(pevent.Graphics, Me.Image, Me.ClientRectangle, Me.ImageAlign)
+                    If Me.Image IsNot Nothing Then Me.DrawImage(pevent.Graphics, Me.Image, Me.ClientRectangle, Me.ImageAlign)
                 Else
                     If iShowUnderline Then
                         If iUnderlineLeft Then
