@@ -245,6 +245,7 @@ err:
                     If InitFileEX(StrTarget) Then
                         tempIcon = System.Drawing.Icon.ExtractAssociatedIcon(StrTarget)
                         Form1.AddStartUpItem(tempIcon.ToBitmap, tempIcon.ToBitmap)
+                        tempIcon.Dispose()
                     Else
                         Form1.AddStartUpItem(Nothing, Nothing)
                     End If
@@ -310,7 +311,7 @@ err:
         End If
 
         If Not Subject = "" Then
-            temp = temp & "?subject=" & Subject
+            temp = temp & "?subject=" & Uri.EscapeDataString(Subject)
         End If
 
         If Not Body = "" Then
@@ -318,7 +319,7 @@ err:
             ' "mailto:a@b?subject=Hi&body=x". The function returns False when Process.Start
             ' throws.
             temp = temp & IIf(Subject = "", "?", "&")
-            temp = temp & "body=" & Body
+            temp = temp & "body=" & Uri.EscapeDataString(Body)
         End If
         Try
             System.Diagnostics.Process.Start(temp)
@@ -355,10 +356,12 @@ err:
                 cur = cur + 1
                 If cur = byteArrayA.Length Then Exit For
             Else
+                i = i - cur
                 cur = 0
                 start = -1
             End If
         Next
+        If cur < byteArrayA.Length Then Return -1
         Return start
     End Function
     Public Function FindSequence(list As Byte(), value As Byte()) As Integer
