@@ -195,7 +195,7 @@ Partial Module Module1
         IsEmptyFolder = False
         DirList = Directory.GetDirectories(path)
         FileList = Directory.GetFiles(path)
-        If UBound(DirList) < 0 And UBound(FileList) < 0 Then IsEmptyFolder = True
+        If DirList IsNot Nothing AndAlso FileList IsNot Nothing AndAlso UBound(DirList) < 0 AndAlso UBound(FileList) < 0 Then IsEmptyFolder = True
     End Function
 
     Function GetOnlyPathFolder(ByVal path As String) As String
