@@ -125,6 +125,7 @@ Public Function SaveKey(ByVal sKeyName As String, ByVal sFileName As String, ByV
     ' access mask the second open uses.
     rc = RegOpenKeyEx(lPredefinedKey, sKeyName, 0, ACCESS_READ, hKey)
     If rc = 0 Then
+        RegCloseKey(hKey)
         If EnablePrivilege(SE_BACKUP_NAME) = False Then Exit Function
         ' The key is opened again after the privilege is enabled, so the handle passed to
         ' RegSaveKeyEx comes from an open made with the privilege in effect.
@@ -136,13 +137,28 @@ Public Function SaveKey(ByVal sKeyName As String, ByVal sFileName As String, ByV
         ' registry view.
         result = RegOpenKeyEx(lPredefinedKey, sKeyName, 0, WRITE_OWNER + KEY_WOW64_64KEY, hKey)
     End If
-    ' RegSaveKeyEx fails if the target file already exists, so any old backup is deleted first.
+    ' RegSaveKeyEx fails if the target file already exists, so any old backup is moved aside first
+    ' and removed only once the new save succeeds.
+    Dim sOldCopy As String = ""
     If Dir(sFileName, vbNormal) <> "" Then
-        Kill(sFileName)
+        sOldCopy = sFileName & ".prev"
+        If Dir(sOldCopy, vbNormal) <> "" Then Kill(sOldCopy)
+        Rename(sFileName, sOldCopy)
+        If Dir(sFileName, vbNormal) <> "" Then sOldCopy = ""
     End If
     ' Saving a hive requires SeBackupPrivilege to be enabled in this process token, which is why
     ' EnablePrivilege runs before this call.
     result = RegSaveKeyEX(hKey, sFileName, 0, 1)
+
+    If sOldCopy <> "" Then
+        If result = 0 Then
+            Kill(sOldCopy)
+        Else
+            If Dir(sFileName, vbNormal) <> "" Then Kill(sFileName)
+            Rename(sOldCopy, sFileName)
+        End If
+    End If
+    SaveKey = (result = 0)
 
     '  Here's the Backup API call
     RegCloseKey(hKey)
@@ -159,6 +175,7 @@ Public Function ReplaceKey(ByVal sKeyName As String, ByVal sNewFileName As Strin
     ' RegReplaceKey needs SeRestorePrivilege. The new hive file only takes effect after the next
     ' restart.
     If rc = 0 Then
+        RegCloseKey(hKey)
         If EnablePrivilege(SE_RESTORE_NAME) = False Then Exit Function
         result = RegOpenKeyEx(lPredefinedKey, sKeyName, 0, ACCESS_READ, hKey)
     Else
@@ -173,6 +190,7 @@ Public Function ReplaceKey(ByVal sKeyName As String, ByVal sNewFileName As Strin
     '   of the specified registry database (hive).
 
     result = RegReplaceKey(hKey, vbNullString, sNewFileName, sOldFileName)
+    ReplaceKey = (result = 0)
 
     '-- To use for registry restoration, the user must first reboot to
     '   MS-DOS and manually copy any existing sOldFileName file to some
@@ -184,7 +202,7 @@ End Function
 ''' <summary>
 ''' Enables the named privilege on this process token. It cannot add a privilege the token does not
 ''' already hold. It returns False if the token cannot be opened, the name is unknown, or the
-''' adjustment call fails.
+''' adjustment call fails or does not assign the privilege.
 ''' </summary>
 Function EnablePrivilege(ByVal seName As String) As Boolean
     Dim rc As Integer
@@ -209,6 +227,7 @@ Function EnablePrivilege(ByVal seName As String) As Boolean
     ' looked up.
     If Err.LastDllError <> 0 Then
         If Err.LastDllError <> 183 Then
+            CloseHandle(lngToken)
             Exit Function
         End If
     End If
@@ -216,6 +235,7 @@ Function EnablePrivilege(ByVal seName As String) As Boolean
     rc = LookupPrivilegeValue(vbNullString, seName, privLuid)
 
     If rc = 0 Then
+        CloseHandle(lngToken)
         Exit Function
     End If
 
@@ -224,7 +244,9 @@ Function EnablePrivilege(ByVal seName As String) As Boolean
     tokenPriv.Privileges.pLuid = privLuid
     ' 16 is the byte size of TOKEN_PRIVILEGES with one entry.
     Dim result As UInteger = AdjustTokenPrivileges(lngToken, 0, tokenPriv, 16, PrevTokenPriv, ReturnLength)
-    Return If(result = 0, False, True)
+    Dim notAllAssigned As Boolean = (Err.LastDllError = 1300)
+    CloseHandle(lngToken)
+    Return If(result = 0 OrElse notAllAssigned, False, True)
 End Function
 ''' <summary>
 ''' Opens with share mode 1 (read sharing only). Only the low 32 bits of the size are returned, as a
@@ -234,7 +256,7 @@ Public Function GetRegSize(ByVal Fname As String) As Integer
     Dim Handle As Integer
     Dim FileSize As Integer
     ' Get the registry database size
-    Handle = CreateFile(Fname, WRITE_OWNER, 1, 0, OPEN_EXISTING, 0, 0)
+    Handle = CreateFile(Fname, WRITE_OWNER Or FILE_READ_ATTRIBUTES, 1, 0, OPEN_EXISTING, 0, 0)
     FileSize = GetFileSize(Handle, FileSize)
     GetRegSize = FileSize
     CloseHandle(Handle)
@@ -264,6 +286,7 @@ Private Declare Function CreateFile Lib "kernel32" Alias "CreateFileA" (ByVal lp
 Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
 Private Declare Function ExitWindowsEx Lib "user32" (ByVal dwOptions As Integer, ByVal dwReserved As Integer) As Integer
 Private Const GENERIC_READ As Integer = &H80000000
+Private Const FILE_READ_ATTRIBUTES As Integer = &H80
 Private Const FILE_SHARE_READ As Integer = 1
 Private Const OPEN_EXISTING As Integer = 3
 Private Const EWX_LOGOFF As Integer = 0
