@@ -30,6 +30,7 @@ Public Class ResizeFilter
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.InterpolationMode = Interpolation
             g.DrawImage(img, 0, 0, _width, _height)
+            g.Dispose()
             Return bmp
         End If
     End Function
