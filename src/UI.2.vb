@@ -149,7 +149,7 @@ Partial Module UI
                             Form1.ImageListDCB.ColorDepth = ColorDepth.Depth32Bit
                             Form1.ImageListDCB.Images.Add(My.Resources.ft20b)
                             For a = 0 To 5
-                                Form1.ImageListDCB.Images.Add(My.Resources.ResourceManager.GetObject("dc20_" & a.ToString))
+                                Form1.ImageListDCB.Images.Add(My.Resources.ResourceManager.GetObject("dc20B_" & a.ToString))
                             Next
 
                             ' ImageList5ForSrartUp is emptied here, and both start-up lists get
@@ -632,9 +632,11 @@ Partial Module UI
             BtnNormal = New Bitmap(100, 100)
             Dim pg As Graphics = Graphics.FromImage(BtnNormal)
             pg.Clear(BtnDownColor)
+            pg.Dispose()
             BtnMove = New Bitmap(100, 100)
             pg = Graphics.FromImage(BtnMove)
             pg.Clear(BtnOverColor)
+            pg.Dispose()
 
             Frm.BackColor = FrmCtlColor
             ' ToolStripManager.Renderer is process-wide. Replacing it affects every ToolStrip in
@@ -1111,6 +1113,7 @@ Partial Module UI
 
                         ShowLineT = False
                         Form1.LinkLabel1.UseCompatibleTextRendering = False
+                        Form1.LinkLabel2.UseCompatibleTextRendering = False
                         ' The top layouts allow 1075x607. When the window is shown and is at most
                         ' 1254 wide, it is snapped back to the minimum, so a window left at the
                         ' side-layout minimum of 1254 shrinks. A wider window keeps its size.
