@@ -38,6 +38,7 @@ Partial Module UI
             g.DrawImage(image, New Rectangle(0, 0, image.Width, image.Height), 0, 0, image.Width, image.Height,
             GraphicsUnit.Pixel, attributes)
         End Using
+        attributes.Dispose()
         Return bitmapImage
     End Function
 
@@ -178,13 +179,19 @@ Partial Module UI
         Form14.PictureBox7.BackColor = iBcolor
 
         ' Tints the black parts of the icon, making a new bitmap on every call.
+        Dim oldImg As Image = Form14.PictureBox8.BackgroundImage
         If SetColorTheme = 1 Then
             'LIGHT THEME
-            Form14.PictureBox8.BackgroundImage = RecolorImg(My.Resources.moon, Color.Black, Color.FromArgb(255, 80, 143, 145))
+            Using src As Image = My.Resources.moon
+                Form14.PictureBox8.BackgroundImage = RecolorImg(src, Color.Black, Color.FromArgb(255, 80, 143, 145))
+            End Using
         Else
             'DARK THEME
-            Form14.PictureBox8.BackgroundImage = RecolorImg(My.Resources.sun, Color.Black, Color.FromArgb(255, 118, 119, 124))
+            Using src As Image = My.Resources.sun
+                Form14.PictureBox8.BackgroundImage = RecolorImg(src, Color.Black, Color.FromArgb(255, 118, 119, 124))
+            End Using
         End If
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
     End Sub
 
