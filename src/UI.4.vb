@@ -25,8 +25,8 @@ Partial Module UI
                         Case Else : Form1.TabControl1.ShowTabHeader = True
                     End Select
                     If frm Is Form1 Then IsModernLeft = False
+                    ModernRect = False
                     If IsWindows10OrNewer(17763) Then
-                        ModernRect = False
                         If frm Is Form1 Then
                             iMargins.cxLeftWidth = 0
                             iMargins.cxRightWidth = 0
@@ -81,8 +81,8 @@ Partial Module UI
                         Case Else : Form1.TabControl1.ShowTabHeader = True
                     End Select
                     If frm Is Form1 Then IsModernLeft = False
+                    ModernRect = False
                     If IsWindows10OrNewer(17763) Then
-                        ModernRect = False
                         If frm Is Form1 Then
                             iMargins.cxLeftWidth = 0
                             iMargins.cxRightWidth = 0
