@@ -224,8 +224,12 @@ Partial Module UI
 
         ' The stored resource is filtered each time, so repeated calls never stack tints on the
         ' current header image.
-        Dim img As Image = hsl.ExecuteFilter(My.Resources.MatteBlue)
+        Dim src As Image = My.Resources.MatteBlue
+        Dim img As Image = hsl.ExecuteFilter(src)
+        If src IsNot Nothing AndAlso src IsNot img Then src.Dispose()
+        Dim oldImg As Image = Form1.PictureBox1.BackgroundImage
         Form1.PictureBox1.BackgroundImage = img
+        If oldImg IsNot Nothing AndAlso oldImg IsNot img AndAlso oldImg IsNot src Then oldImg.Dispose()
     End Sub
 
     Public Sub SetPosIX()
