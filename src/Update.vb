@@ -125,6 +125,7 @@ Module Update
     Public EndCheckUPD As Integer = 0
     Public Function StartCheckUpdate() As Boolean
         On Error Resume Next
+        If Not IsNothing(T77) Then Exit Function
         curstateWindows = 0
         NeedReplaceApp = 0
         items.Clear()
@@ -147,18 +148,16 @@ Module Update
     Public PresentContentLenght As Boolean = True
     Public Sub CheckUPD()
 
-        Dim CurVerFiles As String = ""
         Dim NewVerFiles As String = ""
         Dim ListNewFile As String = ""
 
         On Error Resume Next
         CurVerOriginal = Application.ProductVersion
         LastVerOriginal = GetLastVer()
-        CurVerFiles = CurVerOriginal.Replace(".", "")
         NewVerFiles = LastVerOriginal.Replace(".", "")
 
         If Len(Trim(NewVerFiles)) > 1 Then
-            If CInt(NewVerFiles) > CInt(CurVerFiles) Then
+            If IsNewerVer(LastVerOriginal, CurVerOriginal) Then
                 NeedUPD = 1
                 ListNewFile = GetNewFile()
                 WNew = GetWathNews()
@@ -183,6 +182,18 @@ Module Update
 
 
     End Sub
+    Friend Function IsNewerVer(ByVal newVer As String, ByVal curVer As String) As Boolean
+        Dim n() As String = Split(Trim(newVer), ".")
+        Dim c() As String = Split(Trim(curVer), ".")
+        Dim a As Long, b As Long
+        For k As Integer = 0 To Math.Max(UBound(n), UBound(c))
+            a = 0 : b = 0
+            If k <= UBound(n) AndAlso Not Long.TryParse(n(k), a) Then Return False
+            If k <= UBound(c) AndAlso Not Long.TryParse(c(k), b) Then Return False
+            If a <> b Then Return a > b
+        Next
+        Return False
+    End Function
     Public Sub CheckComplete(ByVal CurVers As String, ByVal lastVers As String, ByVal Wnews As String, ByVal ListNewFile As String, ByVal NeedUpdate As Integer)
         Dim k As Integer
         On Error Resume Next
@@ -197,7 +208,7 @@ Module Update
         Dim lvi As ListViewItem
         For k = 0 To UBound(str_)
             str__ = Split(str_(k), "|")
-            If Len(Trim(str__(2))) > 1 Then
+            If UBound(str__) >= 2 AndAlso Len(Trim(str__(2))) > 1 Then
                 If AppArch = 1 Then
                     If InStr(LCase(Trim(str__(0))), "app.db") <> 0 Then Continue For
                     If InStr(LCase(Trim(str__(0))), "jcleaner.exe") And Not (InStr(LCase(Trim(str__(0))), "jcleaner.exe.config")) Then Continue For
