@@ -100,6 +100,7 @@ Class VTabControl
     Private Const TCM_FIRST As Integer = 4864 ' &H1300
     Private Const TCM_HITTEST As Integer = (TCM_FIRST + 13)
     Private Const TCM_SETPADDING As Integer = (TCM_FIRST + 43)
+    Private hFontCur As IntPtr = IntPtr.Zero
 
     Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
         MyBase.OnFontChanged(e)
@@ -108,6 +109,8 @@ Class VTabControl
 
         ' A nonzero lParam asks the control to redraw with the new font.
         SendMessage(Me.Handle, WM_SETFONT, hClipFont, New IntPtr(-1))
+        If hFontCur <> IntPtr.Zero Then DeleteObject(hFontCur)
+        hFontCur = hClipFont
         SendMessage(Me.Handle, WM_FONTCHANGE, IntPtr.Zero, IntPtr.Zero)
         Me.UpdateStyles()
     End Sub
@@ -220,11 +223,13 @@ Class VTabControl
 
                 ' The key is checked after the index, so a valid ImageKey wins over ImageIndex.
                 If .ImageKey.Length > 0 AndAlso Me.ImageList.Images.ContainsKey(.ImageKey) Then
+                    If img IsNot Nothing Then img.Dispose()
                     img = ImageList.Images(.ImageKey)
                 End If
             End With
         End If
 
+        Dim imgSrc As WinDraw.Image = img
         Dim recf As WinDraw.Rectangle = GetTabRect(id)
 
         ' Only the last tab paints the strip from its right edge to the control width in the form
@@ -305,6 +310,7 @@ Class VTabControl
                         img = UI.RecolorImg(img, UI.TabHeaderImgSelectBaseColor, UI.TabHeaderImgSelectColor)
                     End If
                     gr.DrawImage(img, iRect)
+                    If img IsNot imgSrc Then img.Dispose()
 
                 End If
 
@@ -320,6 +326,7 @@ Class VTabControl
             End If
 
             graphics.DrawImage(bitmask, recf)
+            If imgSrc IsNot Nothing Then imgSrc.Dispose()
 
             ' DrawRectangle covers Width+1 pixels, so widening tab 0 by 1 here lines the outline
             ' up with the fill that was widened by 2.
@@ -356,6 +363,18 @@ Class VTabControl
 
         End Using
     End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
+        If hFontCur <> IntPtr.Zero Then
+            DeleteObject(hFontCur)
+            hFontCur = IntPtr.Zero
+        End If
+    End Sub
+
+    <DllImport("gdi32.dll")>
+    Private Shared Function DeleteObject(ByVal hObject As IntPtr) As Boolean
+    End Function
 
     <DllImport("user32.dll", EntryPoint:="SendMessage")>
     Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr

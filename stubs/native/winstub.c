@@ -43,6 +43,9 @@
  *           frees it. gdi32 regions are left out on purpose: under Mono the WParam of WM_PAINT is
  *           no DC, and past CreateRectRgn the dark-theme ComboBoxEx/DateTimePickerEx paint code
  *           hands it to Graphics.FromHdc, which kills the process (SIGSEGV) instead of throwing.
+ * gdi32     DeleteObject alone (the font VTabControl hands to its tab strip): Mono's Font.ToHfont
+ *           gives the Font's own libgdiplus object, which the Font frees itself, so nothing is
+ *           deleted and it answers success. The other gdi32 calls still find no entry and throw.
  * wininet   FindFirstUrlCacheEntryA, FindNextUrlCacheEntryA, DeleteUrlCacheEntryA: there is no
  *           browser cache here, so a search finds nothing (ERROR_NO_MORE_ITEMS) and a delete
  *           fails (ERROR_FILE_NOT_FOUND).
@@ -829,6 +832,7 @@ typedef struct {
 
 EXPORT int SetWindowTheme(void *hwnd, const void *app, const void *idlist) { return 0; }
 EXPORT BOOL ReleaseCapture(void) { return 1; }
+EXPORT BOOL DeleteObject(void *object) { return 1; }
 EXPORT BOOL IsWindowEnabled(void *hwnd) { return 1; }
 EXPORT BOOL ScreenToClient(void *hwnd, void *point) { return 1; }
 EXPORT BOOL InvalidateRect(void *hwnd, const RECT *r, BOOL erase) { return 1; }
