@@ -183,9 +183,9 @@ Module WTask
 
     Public Function AddTask(ByVal freq As Integer, ByVal Times As String, Optional ByVal DName As Integer = 1, Optional ByVal DM As Integer = 1) As Boolean
         On Error Resume Next
-        ' StartBoundary is today's date joined to Times. Month and day have no leading zero, and
+        ' StartBoundary is today's date joined to Times. Month and day have two digits, and
         ' Times must hold the time part after T, such as 10:00:00.
-        Dim freqs As String = Now.Year.ToString & "-" & Now.Month.ToString & "-" & Now.Day.ToString & "T" & Times
+        Dim freqs As String = Now.Year.ToString & "-" & Now.Month.ToString("00") & "-" & Now.Day.ToString("00") & "T" & Times
         Dim tempfreq3 As Integer
         ' Weekly runs take the day from DName and monthly runs take it from DM. Daily runs use
         ' neither, and freq3 stays 1.
@@ -429,7 +429,7 @@ Module WTask
                 Return Nothing
             End If
         End If
-        TFcount2 = TFcount2 + 1
+        Interlocked.Increment(TFcount2)
         Dim HasDelay As Boolean
         Dim Delay_X As String
         Dim DateGt As Boolean
