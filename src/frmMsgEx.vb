@@ -209,6 +209,9 @@ Public Class frmMsgEx
                 button3.DialogResult = DialogResult.Ignore
         End Select
 
+        AcceptButton = If(defaultButton = MessageBoxDefaultButton.Button3, button3, If(defaultButton = MessageBoxDefaultButton.Button2, button2, button1))
+        ActiveControl = CType(AcceptButton, Control)
+
     End Sub
 
     'Metodo per settare l'icona
