@@ -183,7 +183,7 @@ Module ApiFindF
                 ' When ItsFirstS is 1 on entry, the starting folder itself is not listed. It is
                 ' cleared afterwards, so every deeper folder can be listed.
                 If ItsFirstS = 0 Then
-                    If c = 0 Then
+                    If c = 0 And hItem <> INVALID_HANDLE_VALUE Then
                         If FindAnyText Then
                             If Len(curpath) >= Len(AnyText) Then
                                 If InStr(LCase(curpath), AnyText) <> 0 Then
