@@ -70,7 +70,11 @@ Partial Class Form1
     Private Function AddStartUpRow(ByVal Name As String, ByVal Command As String, ByVal Location As String) As ListViewItem
         Dim bmp As Bitmap = Nothing
         Try
-            If initfile(CorectStr(Command)) Then bmp = Icon.ExtractAssociatedIcon(CorectStr(Command)).ToBitmap
+            If initfile(CorectStr(Command)) Then
+                Using ico As Icon = Icon.ExtractAssociatedIcon(CorectStr(Command))
+                    bmp = ico.ToBitmap
+                End Using
+            End If
         Catch ex As Exception
         End Try
         AddStartUpItem(bmp, bmp)

@@ -543,6 +543,7 @@ Module WTask
                 If InitFileEX(DecodeEnvironmentPath(Pastname)) Then
                     oIcon = Icon.ExtractAssociatedIcon(DecodeEnvironmentPath(Pastname))
                     Form1.AddStartUpItem(oIcon.ToBitmap, oIcon.ToBitmap)
+                    oIcon.Dispose()
                     Pastname = DecodeEnvironmentPath(Pastname)
                 Else
                     ' A drive-qualified path that does not exist gets no icon. A bare name is
@@ -557,6 +558,7 @@ Module WTask
                             If InitFileEX(CorectStr(Pastname)) Then
                                 oIcon = Icon.ExtractAssociatedIcon(CorectStr(Pastname))
                                 Form1.AddStartUpItem(oIcon.ToBitmap, oIcon.ToBitmap)
+                                oIcon.Dispose()
                             Else
                                 Form1.AddStartUpItem(Nothing, Nothing)
                             End If
