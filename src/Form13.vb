@@ -477,16 +477,14 @@ Public Class Form13
     End Sub
 
     Public Sub CheckUPD()
-        Dim curVer As String = ""
         Dim lastVer As String = ""
         Dim newFiles As String = ""
         On Error Resume Next
         CurVerOriginal = Application.ProductVersion
         LastVerOriginal = GetLastVer()
-        curVer = CurVerOriginal.Replace(".", "")
         lastVer = LastVerOriginal.Replace(".", "")
         If Len(Trim(lastVer)) > 1 Then
-            If CInt(lastVer) > CInt(curVer) Then
+            If IsNewerVer(LastVerOriginal, CurVerOriginal) Then
                 NeedUPD = 1
                 newFiles = GetNewFile()
                 WNew = GetWathNews()
@@ -547,7 +545,7 @@ Public Class Form13
 
         For i = 0 To UBound(sLins)
             SLin = Split(sLins(i), "|")
-            If Len(Trim(SLin(2))) > 1 Then
+            If UBound(SLin) >= 2 AndAlso Len(Trim(SLin(2))) > 1 Then
                 If AppArch = 1 Then
                     If InStr(LCase(Trim(SLin(0))), "app.db") <> 0 Then Continue For
                     If InStr(LCase(Trim(SLin(0))), "jcleaner.exe") And Not InStr(LCase(Trim(SLin(0))), "jcleaner.exe.config") Then Continue For
