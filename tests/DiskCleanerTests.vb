@@ -93,6 +93,18 @@ Public Class DiskCleanerTests
     End Sub
 
     <Fact>
+    Public Sub AFileThatEndsInTwoSwitchedOnTypesIsListedOnce()
+        Dim f = Start()
+        writeINI(AppPath() & ConfPatch, "DCUserFileType", "old.bak", "1", False)
+        Try
+            f.ScanDisk()
+        Finally
+            writeINI(AppPath() & ConfPatch, "DCUserFileType", "old.bak", "", True)
+        End Try
+        Assert.Single(Rows(f), Function(s) s.EndsWith("drive/old.bak|400"))
+    End Sub
+
+    <Fact>
     Public Sub AnIgnoredPathIsLeftOutOfTheNextScan()
         Dim f = Start()
         f.ScanDisk()

@@ -62,6 +62,31 @@ Public Class UpdateAboutLicenceTests
     End Sub
 
     <Fact>
+    Public Sub AnOlderServerVersionIsNoUpdateAndABlankLastLineIsNoFile()
+        TestApp.Start()
+        ' With the files checked too, a check that finds no newer version still ends (EndCheckUPD 1).
+        Dim files As Integer = CheckAutoUPDLastFile
+        CheckAutoUPDLastFile = 1
+        Dim p As Process = Serve("0.9.9.99", "Data\upd-test.db|Application database|0123456789ABCDEF0123456789ABCDEF01234567")
+        EndCheckUPD = 0
+        Global.ALNOTOR.Update.StartCheckUpdate()
+        WaitFor(Function() EndCheckUPD = 1)
+        p.Kill()
+        CheckAutoUPDLastFile = files
+        Assert.Equal(0, NeedUPD)
+        p = Serve("9.0.0.0", "Data\upd-test.db|Application database|0123456789ABCDEF0123456789ABCDEF01234567" & vbCrLf)
+        FormUPDloadType = 0
+        EndCheckUPD = 0
+        Global.ALNOTOR.Update.StartCheckUpdate()
+        WaitFor(Function() EndCheckUPD = 1)
+        p.Kill()
+        Dim f As Form13 = Program.Forms.Form13
+        f.Show()
+        Assert.Equal(1, f.ListView1.Items.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub UpdateNowReplacesTheChangedFile()
         ' Updating needs an elevated process (Form13 asks IsAdm; root here).
         If Not IsAdm() Then Return
