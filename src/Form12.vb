@@ -1594,7 +1594,7 @@ Public Class Form12
                     If ListView1.Items.Count > 0 Then
                         ListView1.ShowHScrol = True
                         SetWindowTheme(ListView1.Handle, style, Nothing)
-                        LVProcStyle = LVDefStyle Or &H20 Or LVS_EX_DOUBLEBUFFER
+                        LVProcStyle = LVDefStyle Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                         SendMessage(ListView1.Handle, &H127, MakeLong(1, 1), 0)
                     Else
                         ListView1.ShowHScrol = False

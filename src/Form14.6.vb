@@ -514,7 +514,7 @@ Partial Public Class Form14
                             ' mask of 0 applying to every style bit.
                             If ListView1.Items.Count > 0 Then
                                 SetWindowTheme(ListView1.Handle, ThemeName, Nothing)
-                                Style = Me.ListLVDefStyle14(0) Or &H20 Or &H10000
+                                Style = Me.ListLVDefStyle14(0) Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                                 SendMessage(ListView1.Handle, &H127, MakeLong(1, 1), 0)
                             Else
                                 Style = Me.ListLVDefStyle14(0)
@@ -530,7 +530,7 @@ Partial Public Class Form14
                         Case True
                             If ListView8.Items.Count > 0 Then
                                 SetWindowTheme(ListView8.Handle, ThemeName, Nothing)
-                                Style = Me.ListLVDefStyle14(8) Or &H10000
+                                Style = Me.ListLVDefStyle14(8) Or LVS_EX_DOUBLEBUFFER
                                 SendMessage(ListView8.Handle, &H127, MakeLong(1, 1), 0)
                             Else
                                 Style = Me.ListLVDefStyle14(8)

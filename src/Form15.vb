@@ -1412,7 +1412,7 @@ Public Class Form15
                 If Me.ListView6.Items.Count > 0 Then
                     Me.ListView6.ShowHScrol = True
                     Call SetWindowTheme(Me.ListView6.Handle, headerStyleXP, Nothing)
-                    newStyle = LVDefStyle Or &H20 Or &H10000
+                    newStyle = LVDefStyle Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                     SendMessage(Me.ListView6.Handle, &H127, MakeLong(1, 1), 0)
                 Else
                     Me.ListView6.ShowHScrol = False

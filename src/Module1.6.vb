@@ -64,7 +64,7 @@ Partial Module Module1
                     If Form1.ListView1.Items.Count > 0 Then
                         Form1.ListView1.ShowHScrol = True
                         SetWindowTheme(Form1.ListView1.Handle, ThemeType, Nothing)
-                        dwStyle = ListLVDefStyle(0) Or &H20 Or &H10000 'LVS_EX_FULLROWSELECT, LVS_EX_DOUBLEBUFFER
+                        dwStyle = ListLVDefStyle(0) Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                         ' MakeLong(1, 1) sends UIS_SET with UISF_HIDEFOCUS, so focus rectangles
                         ' are hidden.
                         SendMessage(Form1.ListView1.Handle, &H127, MakeLong(1, 1), Nothing) 'WM_CHANGEUISTATE
@@ -80,7 +80,7 @@ Partial Module Module1
                     SetWindowTheme(header, SetHeaderLvStyle, Nothing)
                     ' A mask of 0 makes dwStyle replace every extended style bit, so bits missing
                     ' from dwStyle are cleared.
-                    SendMessage(Form1.ListView1.Handle, &H1036, 0, dwStyle) 'LVM_SETEXTENDEDLISTVIEWSTYLE
+                    SendMessage(Form1.ListView1.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, 0, dwStyle)
 
                     Exit Function
 
@@ -89,7 +89,7 @@ Partial Module Module1
                     If Form1.ListView3.Items.Count > 0 Then
                         Form1.ListView3.ShowHScrol = True
                         SetWindowTheme(Form1.ListView3.Handle, ThemeType, Nothing)
-                        dwStyle = ListLVDefStyle(2) Or &H20 Or &H10000 'LVS_EX_FULLROWSELECT, LVS_EX_DOUBLEBUFFER
+                        dwStyle = ListLVDefStyle(2) Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                         SendMessage(Form1.ListView3.Handle, &H127, MakeLong(1, 1), Nothing) 'WM_CHANGEUISTATE
                     Else
                         Form1.ListView3.ShowHScrol = False
@@ -99,7 +99,7 @@ Partial Module Module1
 
                     header = SendMessage(Form1.ListView3.Handle, LVM_GETHEADER, 0, Nothing) 'get the control handle to the header control
                     SetWindowTheme(header, SetHeaderLvStyle, Nothing)
-                    SendMessage(Form1.ListView3.Handle, &H1036, 0, dwStyle) 'LVM_SETEXTENDEDLISTVIEWSTYLE
+                    SendMessage(Form1.ListView3.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, 0, dwStyle)
                     Exit Function
 
                 Case 3
@@ -107,7 +107,7 @@ Partial Module Module1
                     If Form1.ListView4.Items.Count > 0 Then
                         Form1.ListView4.ShowHScrol = True
                         SetWindowTheme(Form1.ListView4.Handle, ThemeType, Nothing)
-                        dwStyle = ListLVDefStyle(3) Or &H20 Or &H10000 'LVS_EX_FULLROWSELECT, LVS_EX_DOUBLEBUFFER
+                        dwStyle = ListLVDefStyle(3) Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                         SendMessage(Form1.ListView4.Handle, &H127, MakeLong(1, 1), Nothing) 'WM_CHANGEUISTATE
                     Else
                         Form1.ListView4.ShowHScrol = False
@@ -117,7 +117,7 @@ Partial Module Module1
 
                     header = SendMessage(Form1.ListView4.Handle, LVM_GETHEADER, 0, Nothing) 'get the control handle to the header control
                     SetWindowTheme(header, SetHeaderLvStyle, Nothing)
-                    SendMessage(Form1.ListView4.Handle, &H1036, 0, dwStyle) 'LVM_SETEXTENDEDLISTVIEWSTYLE
+                    SendMessage(Form1.ListView4.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, 0, dwStyle)
                     Exit Function
 
                 Case 4
@@ -125,7 +125,7 @@ Partial Module Module1
                     If Form1.ListView5.Items.Count > 0 Then
                         Form1.ListView5.ShowHScrol = True
                         SetWindowTheme(Form1.ListView5.Handle, ThemeType, Nothing)
-                        dwStyle = ListLVDefStyle(4) Or &H20 Or &H10000 'LVS_EX_FULLROWSELECT, LVS_EX_DOUBLEBUFFER
+                        dwStyle = ListLVDefStyle(4) Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                         SendMessage(Form1.ListView5.Handle, &H127, MakeLong(1, 1), Nothing) 'WM_CHANGEUISTATE
                     Else
                         Form1.ListView5.ShowHScrol = False
@@ -135,7 +135,7 @@ Partial Module Module1
 
                     header = SendMessage(Form1.ListView5.Handle, LVM_GETHEADER, 0, Nothing) 'get the control handle to the header control
                     SetWindowTheme(header, SetHeaderLvStyle, Nothing)
-                    SendMessage(Form1.ListView5.Handle, &H1036, 0, dwStyle) 'LVM_SETEXTENDEDLISTVIEWSTYLE
+                    SendMessage(Form1.ListView5.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, 0, dwStyle)
                     Exit Function
 
                 Case 6
@@ -143,7 +143,7 @@ Partial Module Module1
                     If Form1.ListView7.Items.Count > 0 Then
                         Form1.ListView7.ShowHScrol = True
                         SetWindowTheme(Form1.ListView7.Handle, ThemeType, Nothing)
-                        dwStyle = ListLVDefStyle(6) Or &H20 Or &H10000 'LVS_EX_FULLROWSELECT, LVS_EX_DOUBLEBUFFER
+                        dwStyle = ListLVDefStyle(6) Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                         SendMessage(Form1.ListView7.Handle, &H127, MakeLong(1, 1), Nothing) 'WM_CHANGEUISTATE
                     Else
                         Form1.ListView7.ShowHScrol = False
@@ -153,7 +153,7 @@ Partial Module Module1
 
                     header = SendMessage(Form1.ListView7.Handle, LVM_GETHEADER, 0, Nothing) 'get the control handle to the header control
                     SetWindowTheme(header, SetHeaderLvStyle, Nothing)
-                    SendMessage(Form1.ListView7.Handle, &H1036, 0, dwStyle) 'LVM_SETEXTENDEDLISTVIEWSTYLE
+                    SendMessage(Form1.ListView7.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, 0, dwStyle)
                     Exit Function
 
                 Case 7
@@ -164,7 +164,7 @@ Partial Module Module1
                     If Form1.ListView9.Items.Count > 0 Then
                         Form1.ListView9.ShowHScrol = True
                         SetWindowTheme(Form1.ListView9.Handle, ThemeType, Nothing)
-                        dwStyle = ListLVDefStyle(8) Or &H20 Or &H10000 'LVS_EX_FULLROWSELECT, LVS_EX_DOUBLEBUFFER
+                        dwStyle = ListLVDefStyle(8) Or LVS_EX_FULLROWSELECT Or LVS_EX_DOUBLEBUFFER
                         SendMessage(Form1.ListView9.Handle, &H127, MakeLong(1, 1), Nothing) 'WM_CHANGEUISTATE
                     Else
                         Form1.ListView9.ShowHScrol = False
@@ -174,7 +174,7 @@ Partial Module Module1
 
                     header = SendMessage(Form1.ListView9.Handle, LVM_GETHEADER, 0, Nothing) 'get the control handle to the header control
                     SetWindowTheme(header, SetHeaderLvStyle, Nothing)
-                    SendMessage(Form1.ListView9.Handle, &H1036, 0, dwStyle) 'LVM_SETEXTENDEDLISTVIEWSTYLE
+                    SendMessage(Form1.ListView9.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, 0, dwStyle)
                     Exit Function
 
 

@@ -33,7 +33,7 @@ Class VTabControl
         ' With the headers hidden at run time, the base handler is skipped, so the tab control
         ' never shrinks the page area for the header strip. The caller keeps the rectangle written
         ' above. The designer always shows headers so pages can still be picked there.
-        If m.Msg = 4904 And ShowTabs = False And Not Me.DesignMode Then
+        If m.Msg = TCM_ADJUSTRECT And ShowTabs = False And Not Me.DesignMode Then
             m.Result = CType(1, IntPtr)
         Else
             MyBase.WndProc(m)

@@ -462,7 +462,7 @@ Module WTask
                 For Each objTrigger In oTask.Definition.Triggers
                     ' Types 8 and 9 are boot and logon triggers, and only those mark the task as a
                     ' startup item with a delay.
-                    If objTrigger.Type = 8 Or objTrigger.Type = 9 Then
+                    If objTrigger.Type = TriggerTypeBoot Or objTrigger.Type = TriggerTypeLogon Then
                         HasDelay = True
                         ' Delay is an XML duration string such as PT30S. An unset delay becomes an
                         ' empty string.
