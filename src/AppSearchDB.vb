@@ -59,7 +59,7 @@ Public Module AppSearchDB
                 .iDefA = f(6), .iDef = f(7), .iDataName = f(8), .iDataID = f(9), .Folder = f(10), .Child = f(11), .Masks = f(12), .Text = f(13), .Mode = f(14)}
             Dim key As String, def As String
             If a.iShowChildData.ToLower = "true" Then
-                ' The settings tree keys a data item by its first row (Form14.8.vb TreeView1_AfterCheck).
+                ' The settings tree keys a data item by its first row (Form14.HeaderTheme.vb TreeView1_AfterCheck).
                 If LCase(a.App_id) <> lastApp Or LCase(a.iDataName) <> lastName Then groupKey = a.App_id & a.iDataID
                 key = groupKey
                 def = a.iDef
