@@ -134,11 +134,9 @@ Module Update
         WNew = ""
         CurVerOriginal = ""
         LastVerOriginal = ""
-        If IsNothing(T77) Then
-            T77 = New System.Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf vThreads77))
-            T77.IsBackground = True
-            T77.Start()
-        End If
+        T77 = New System.Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf vThreads77))
+        T77.IsBackground = True
+        T77.Start()
     End Function
     Private Sub vThreads77(ByVal stateInfo As Object)
         On Error Resume Next
