@@ -397,16 +397,16 @@ Public Class Form16
             ' six-field records.
             If InStr(RegKeys, ":\") <> 0 Or InStr(RegKeys, "/") = 1 Then
                 Dim vItmsFile(1) As String
-                ' The command is expected to start with a quote. The target runs up to the next
-                ' quote, and the arguments start two characters after it, skipping the quote and a
-                ' space. For "C:\a b\x.exe" /min the closing quote is at 14, so the target is
-                ' Mid(s, 2, 12) = C:\a b\x.exe and the arguments are Mid(s, 16) = /min.
+                ' A quoted command's target runs up to the next quote, and the arguments start two
+                ' characters after it, skipping the quote and a space. For "C:\a b\x.exe" /min the
+                ' closing quote is at 14, so the target is Mid(s, 2, 12) = C:\a b\x.exe and the
+                ' arguments are Mid(s, 16) = /min. A command without quotes is the target as a whole.
                 cline = InStr(2, vItms(1), Chr(34))
                 If cline > 0 Then
                     vItmsFile(0) = Mid(vItms(1), 2, cline - 2)
                     vItmsFile(1) = Mid(vItms(1), cline + 2)
                 Else
-                    vItmsFile(0) = Mid(vItms(1), 2, cline - 2)
+                    vItmsFile(0) = vItms(1)
                     vItmsFile(1) = ""
                 End If
                 If Trim(vItmsFile(1)) = "" Then
@@ -933,6 +933,18 @@ pass1:      ToolStripLabel1.Text = LanguageBD(164) & " " & ListView2.Items.Count
                                 RegKeys = "HKCU\Run"
                             Case LCase("HKCU\RunOnce")
                                 RegKeys = "HKCU\RunOnce"
+                            Case LCase("HKLM\Run*32 bit")
+                                RegKeys = "HKLM\Run*32 bit"
+                            Case LCase("HKLM\Run*32 bit (x86)")
+                                RegKeys = "HKLM\Run*32 bit (x86)"
+                            Case LCase("HKLM\Run*32 bit (arm)")
+                                RegKeys = "HKLM\Run*32 bit (arm)"
+                            Case LCase("HKLM\RunOnce*32 bit")
+                                RegKeys = "HKLM\RunOnce*32 bit"
+                            Case LCase("HKLM\RunOnce*32 bit (x86)")
+                                RegKeys = "HKLM\RunOnce*32 bit (x86)"
+                            Case LCase("HKLM\RunOnce*32 bit (arm)")
+                                RegKeys = "HKLM\RunOnce*32 bit (arm)"
                             Case LCase("All User"), LCase("StartUP Folder\All User")
                                 strItm = 1
                                 RegKeys = GetSpecialFolderPath(Folder.CSIDL_COMMON_STARTUP)

@@ -100,12 +100,13 @@ Public Class ListViewEx
 
         Select Case m.Msg
             ' The header wrapper is detached and dropped here, so the next WM_CREATE attaches a
-            ' fresh one to the new header window.
+            ' fresh one to the new header window. The base handler then runs its own cleanup.
             Case WM_DESTROY
                 If (mHeader IsNot Nothing) Then
                     mHeader.ReleaseHandle()
                 End If
                 mHeader = Nothing
+                MyBase.WndProc(m)
 
             ' When HandleNotify cancels a change, the base handler is skipped so the Result it set
             ' is returned unchanged.

@@ -3,6 +3,7 @@ Imports Microsoft.Win32
 ''' <summary>Startup manager (tab 4): list, add, disable/enable, delete and restore.</summary>
 Public Class StartupManagerTests
     Private Const RunKey As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Run"
+    Private Const Wow32RunKey As String = "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run"
     Private Const TaskXmlText As String = "<Task version=""1.2"" xmlns=""http://schemas.microsoft.com/windows/2004/02/mit/task""><Triggers><LogonTrigger><Delay>PT30S</Delay></LogonTrigger></Triggers>" &
         "<Actions Context=""Author""><Exec><Command>/bin/true</Command><Arguments>-t</Arguments></Exec></Actions></Task>"
 
@@ -140,6 +141,34 @@ Public Class StartupManagerTests
             Assert.True(InitTask("SUpTestTask"))
         Finally
             CleanUp("SUpTestDel") : CleanUp("SUpTestLnk") : CleanUp("SUpTestTask")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheRestoreCenterRestoresAnUnquotedCommandAndKeepsThe32BitRecordsWhenAnotherIsDeleted()
+        Dim f As Form1 = Shown()
+        Dim rc As Form16 = Global.ALNOTOR.My.MyProject.Forms.Form16
+        Try
+            SetRegValue(RegistryHive.LocalMachine, Wow32RunKey, "SUpTest32", "/bin/true -w", RegistryValueKind.String)
+            f.StartUPRunKeys()
+            SelectOnly(f, "SUpTest32")
+            f.ToolStripMenuItem14.PerformClick()
+            SaveRegBackUP(AppPath() & "Backup\StartUP Manager.Backup", "Current User|01.01.2000|1:00:00|" & GetUName() & "|", True, "SUpTestBare", "/bin/true", True, 0)
+
+            rc.Show()
+            Dim bare As ListViewItem = rc.ListView2.Items.Cast(Of ListViewItem).Single(Function(i) InStr(i.Tag.ToString, "SUpTestBare") > 0)
+            rc.RestoreBackup(bare.Tag.ToString & "\StartUp Manager", False)
+            Assert.Equal("""/bin/true""", GetTarget(UserLnk("SUpTestBare")))
+
+            bare.Checked = True
+            rc.ToolStripButton1.PerformClick()
+            Dim kept As String = File.ReadAllText(AppPath() & "Backup\StartUP Manager.Backup")
+            Assert.DoesNotContain("SUpTestBare", kept)
+            Assert.Contains("SUpTest32", kept)
+        Finally
+            rc.Close()
+            DelRegValue("HKEY_LOCAL_MACHINE\" & Wow32RunKey, "SUpTest32")
+            CleanUp("SUpTestBare")
         End Try
     End Sub
 
